@@ -82,8 +82,8 @@ Public Class miniuboot
         'nagrywanie danych do flasha
         zapisz_status("Wykonywanie zmian...")
         ' The variable now holds the command output rather than the address, and only the "Done"
-        ' check below reads it.
-        local_bootcmd = komenda_telnet("/tmp/fw_setenv bootcmd bootm " & local_bootcmd, Telnet, 10, "", False)
+        ' check below reads it. The write uses the fw_setenv unpacked into /tmp/mini-helper above.
+        local_bootcmd = komenda_telnet("./fw_setenv bootcmd bootm " & local_bootcmd, Telnet, 10, "", False)
 
         'wylogowanie z Telnet
         Try

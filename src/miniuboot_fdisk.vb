@@ -184,6 +184,10 @@ Public Class miniuboot_fdisk
         miniuboot_functions.obsluga_partycji_mini("/dev/" & wybrane_urzadzenie & "4", nazwa4.Text, True, typ_partycji4.SelectedItem, False)
     End Sub
 
+    Private Sub Button_rozpakuj_na_partycji1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rozpakuj_na_partycji1.Click
+        miniuboot_functions.obsluga_partycji_mini("/dev/" & wybrane_urzadzenie & "1", nazwa1.Text, False, typ_partycji1.SelectedItem, True)
+    End Sub
+
     Private Sub Button_rozpakuj_na_partycji2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_rozpakuj_na_partycji2.Click
         miniuboot_functions.obsluga_partycji_mini("/dev/" & wybrane_urzadzenie & "2", nazwa2.Text, False, typ_partycji2.SelectedItem, True)
     End Sub

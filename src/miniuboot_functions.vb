@@ -268,23 +268,23 @@ Module miniuboot_functions
                     wyjscie_telnetu = telnetclient.Read
                     write_log(wyjscie_telnetu, True, True)
 
-                    ' A missing partition 1 does not end the function; its result is overwritten
-                    ' by the partition 2 check.
-                    If InStr(wyjscie_telnetu, pendrive & "1") Then
+                    ' /proc/partitions names the partitions without /dev/. A missing partition 1
+                    ' does not end the function; its result is overwritten by the partition 2 check.
+                    If InStr(wyjscie_telnetu, Replace(pendrive, "/dev/", "") & "1") Then
                         write_log(LANG.translate("Partycja 1 znaleziona", False), True, True)
                         flaga_partycja_utworzona = True
                     End If
-                    If InStr(wyjscie_telnetu, pendrive & "2") Then
+                    If InStr(wyjscie_telnetu, Replace(pendrive, "/dev/", "") & "2") Then
                         write_log(LANG.translate("Partycja 2 znaleziona", False), True, True)
                         flaga_partycja_utworzona = True
                     Else : flaga_partycja_utworzona = False : Exit Function
                     End If
-                    If InStr(wyjscie_telnetu, pendrive & "3") Then
+                    If InStr(wyjscie_telnetu, Replace(pendrive, "/dev/", "") & "3") Then
                         write_log(LANG.translate("Partycja 3 znaleziona", False), True, True)
                         flaga_partycja_utworzona = True
                     Else : flaga_partycja_utworzona = False : Exit Function
                     End If
-                    If InStr(wyjscie_telnetu, pendrive & "4") Then
+                    If InStr(wyjscie_telnetu, Replace(pendrive, "/dev/", "") & "4") Then
                         write_log(LANG.translate("Partycja 4 znaleziona", False), True, True)
                         flaga_partycja_utworzona = True
                     Else : flaga_partycja_utworzona = False : Exit Function
@@ -633,14 +633,15 @@ Module miniuboot_functions
         miniuboot_bootmenu.zapisz_status("Zapis bootdesc_" & numer_bootitem)
         komenda_telnet("mkdir /tmp/mini-helper ; cd /tmp/mini-helper", telnetclient, 0, "", False)
         ' fw_setenv with only a name and no value deletes that variable, so these three calls
-        ' remove the whole boot entry.
-        odpowiedz_telnetu2 = komenda_telnet("/tmp/mini-helper/fw_setenv bootdesc_" & numer_bootitem, telnetclient, 0, "", False)
+        ' remove the whole boot entry. They use /tmp/fw_setenv, which "pobierz" unpacked from
+        ' bootargs.tar.gz, as zapisz_bootarg does.
+        odpowiedz_telnetu2 = komenda_telnet("/tmp/fw_setenv bootdesc_" & numer_bootitem, telnetclient, 0, "", False)
 
         miniuboot_bootmenu.zapisz_status("Zapis bootcmd_" & numer_bootitem)
-        odpowiedz_telnetu2 = komenda_telnet("/tmp/mini-helper/fw_setenv bootcmd_" & numer_bootitem, telnetclient, 0, "", False)
+        odpowiedz_telnetu2 = komenda_telnet("/tmp/fw_setenv bootcmd_" & numer_bootitem, telnetclient, 0, "", False)
 
         miniuboot_bootmenu.zapisz_status("Zapis bootargs_" & numer_bootitem)
-        odpowiedz_telnetu2 = komenda_telnet("/tmp/mini-helper/fw_setenv bootargs_" & numer_bootitem, telnetclient, 0, "", False)
+        odpowiedz_telnetu2 = komenda_telnet("/tmp/fw_setenv bootargs_" & numer_bootitem, telnetclient, 0, "", False)
 
         miniuboot_bootmenu.zapisz_status("Zapis parametrów wykonany")
 
