@@ -28,5 +28,5 @@ unshare --mount --pid --fork --kill-child /bin/sh -c '
 tpid=$!
 mono "$here/../ftp/bin/ftp.exe" "$root" "$addr" &
 fpid=$!
-trap 'kill -KILL $tpid; kill $fpid; wait; exit 0' TERM INT
+trap 'kill -KILL $tpid; kill $fpid; wait 2> /dev/null; exit 0' TERM INT
 wait

@@ -33,9 +33,10 @@ Public Module Ui
                      End Try
                      done.Set()
                  End Sub)
-        done.Wait()
+        If Not done.Wait(TimeSpan.FromMinutes(8)) Then failure = New TimeoutException("the program did not finish")
         replies.Clear()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.Message & vbLf & "Dialogs seen:" & vbLf & String.Join(vbLf, Seen), failure)
+        Seen.Clear()
     End Sub
 
     ''' <summary>The next dialogs whose text holds key get these replies in turn; the last one stays.</summary>

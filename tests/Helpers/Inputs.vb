@@ -1,0 +1,32 @@
+''' <summary>Inputs of the tests' own, made in a temporary folder.</summary>
+Public Module Inputs
+
+    Public Function NewFolder() As String
+        Dim d As String = Path.Combine(Path.GetTempPath(), "inputs-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    ''' <summary>A tar.gz of the given files (path within the archive, content), made with tar.</summary>
+    Public Function TarGz(ByVal ParamArray files() As KeyValuePair(Of String, String)) As String
+        Dim d As String = NewFolder()
+        For Each f In files
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(d, f.Key)))
+            File.WriteAllText(Path.Combine(d, f.Key), f.Value)
+        Next
+        Dim archive As String = d & ".tar.gz"
+        Process.Start("tar", "czf " & archive & " -C " & d & " " & String.Join(" ", files.Select(Function(f) f.Key))).WaitForExit()
+        Return archive
+    End Function
+
+    Public Function Entry(ByVal name As String, ByVal content As String) As KeyValuePair(Of String, String)
+        Return New KeyValuePair(Of String, String)(name, content)
+    End Function
+
+    ''' <summary>A Neutrino image: usr/local/bin/neutrino of 20 KB and a German neutrino.conf.</summary>
+    Public Function NeutrinoImage() As String
+        Return TarGz(Entry("usr/local/bin/neutrino", New String("N"c, 20000)),
+                     Entry("usr/local/share/config/neutrino.conf", "language=deutsch" & vbLf & "epg_dir=/media/sda1/epg" & vbLf))
+    End Function
+
+End Module
