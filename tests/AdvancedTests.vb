@@ -11,8 +11,9 @@ Public Class AdvancedTests
     Public Sub Advanced_options_open_the_miniuboot_window()
         Ui.Run(Sub()
                    Program.Start()
+                   Ui.Reply("Obsługa mini uboot", DialogResult.Cancel)
                    Main().Button_advanced.PerformClick()
-                   Assert.Contains(Ui.Seen, Function(t) t.Contains("Włącz/Wyłącz mini uboot"))
+                   Assert.Contains(Ui.Seen, Function(t) t.StartsWith("Obsługa mini uboot"))
                End Sub)
     End Sub
 

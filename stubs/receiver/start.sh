@@ -20,6 +20,8 @@ done
 # The environment block answers under mtd4 too (bootargs.tar.gz's fw_env.config names mtd4).
 ln -s mtd7 "$root/dev/mtd4"
 truncate -s 4G "$root/dev/sda"
+printf '%s\n' o n p 1 '' '' w | /bin/busybox fdisk "$root/dev/sda" > /dev/null 2>&1 || true
+touch "$root/dev/sda1"
 unshare --mount --pid --fork --kill-child /bin/sh -c '
   mount -t devpts -o newinstance,ptmxmode=0666 devpts "$1/dev/pts"
   ln -sf pts/ptmx "$1/dev/ptmx"

@@ -23,9 +23,17 @@ Public Module Inputs
         Return New KeyValuePair(Of String, String)(name, content)
     End Function
 
-    ''' <summary>A Neutrino image: usr/local/bin/neutrino of 20 KB and a German neutrino.conf.</summary>
+    ''' <summary>Text of random letters that compresses little, so that archives are tens of KB.</summary>
+    Public Function Noise(ByVal length As Integer) As String
+        Dim bytes(length * 3 \ 4) As Byte
+        Dim random As New Random(length)
+        random.NextBytes(bytes)
+        Return Convert.ToBase64String(bytes).Substring(0, length)
+    End Function
+
+    ''' <summary>A Neutrino image: usr/local/bin/neutrino of 20000 bytes and a German neutrino.conf.</summary>
     Public Function NeutrinoImage() As String
-        Return TarGz(Entry("usr/local/bin/neutrino", New String("N"c, 20000)),
+        Return TarGz(Entry("usr/local/bin/neutrino", Noise(20000)),
                      Entry("usr/local/share/config/neutrino.conf", "language=deutsch" & vbLf & "epg_dir=/media/sda1/epg" & vbLf))
     End Function
 

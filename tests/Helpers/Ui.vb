@@ -88,10 +88,14 @@ Public Module Ui
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If Not form.Modal OrElse Not form.Visible OrElse Not answered.Add(form) Then Continue For
                 Dim kind As String = form.GetType().FullName
-                If kind.StartsWith("miniuboot_instalator.") Then Continue For
                 Dim text As String = Texts(form)
                 Seen.Add(text)
                 Dim reply As Object = Answer(text)
+                If kind.StartsWith("miniuboot_instalator.") Then
+                    ' A window of the program's own, opened modally: closed only when a reply names it.
+                    If reply IsNot Nothing Then form.DialogResult = DialogResult.Cancel Else answered.Remove(form)
+                    Continue For
+                End If
                 Dim buttons = AllControls(form).OfType(Of Button)().ToList()
                 Dim boxes = AllControls(form).Where(Function(c) TypeOf c Is TextBox OrElse (c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).ToList()
                 If kind.Contains("MessageBox") Then
