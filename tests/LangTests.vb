@@ -48,7 +48,7 @@ Public Class LangTests
                        Program.Start()
                        LANG.translate("Nowy tekst")
                    End Sub)
-            Assert.Contains("msgid ""Nowy tekst""" & vbCrLf & "msgEN ""TRANSLATE: Nowy tekst""", File.ReadAllText(AppDir & "scmini.translations"))
+            Assert.Contains("msgid ""Nowy tekst""" & Environment.NewLine & "msgEN ""TRANSLATE: Nowy tekst""", File.ReadAllText(AppDir & "scmini.translations"))
         Finally
             Clean()
         End Try

@@ -28,7 +28,7 @@ Public Class TelnetTests
 
     <Fact>
     Public Sub Login_answers_the_login_and_password_prompts()
-        Using peer As New Peer("127.0.0.1", 0, Peer.Bytes("box login: "), Function(l) If(l = "root", "Password: ", "") & If(l = "kathrein", "#", ""))
+        Using peer As New Peer("127.0.0.1", 0, Peer.Bytes("box login: "), Function(l) If(l = "root", "Password: ", "# "))
             Ui.Run(Sub()
                        Dim telnet As New TelnetConnection("127.0.0.1", peer.Port)
                        Dim answer As String = telnet.Login("root", "kathrein", 100)
@@ -61,7 +61,7 @@ Public Class TelnetTests
 
     <Fact>
     Public Sub Komenda_telnet_strips_the_echo_and_stops_at_the_prompt()
-        Using peer As New Peer("127.0.0.1", 0, Peer.Bytes("/ # "), Function(l) l & vbCrLf & "answer of " & l & vbCrLf)
+        Using peer As New Peer("127.0.0.1", 0, Peer.Bytes("/ # "), Function(l) l & vbCrLf & "answer of " & l & vbCrLf & "/ # ")
             Ui.Run(Sub()
                        Dim telnet As New TelnetConnection("127.0.0.1", peer.Port)
                        telnet.Read()

@@ -18,6 +18,9 @@ Namespace MinimalisticTelnet
         Dim TimeOutMs As Integer = 350
 
         Private Function textcleanup(ByVal str As String) As String
+            ' This pattern contains ESC, "[0;34m" and "[0m", so it must run before those are removed
+            ' below.
+            str = Replace(str, Chr(27) + "[0;34m--> " & Chr(27) + "[0m", "")
             str = Replace(str, "[0;31m", "")
             str = Replace(str, "[1;31m", "")
             str = Replace(str, "[0;32m", "")
@@ -31,8 +34,6 @@ Namespace MinimalisticTelnet
             str = Replace(str, "[0;37m", "")
             str = Replace(str, "[1;37m", "")
             str = Replace(str, "[1;37m", "")
-            ' This pattern contains ESC and "[0m", so it must run before those are removed below.
-            str = Replace(str, Chr(27) + "[0;34m--> " & Chr(27) + "[0m", "")
             str = Replace(str, "[0m", "")
             str = Replace(str, "[0;0m", "")
             str = Replace(str, " " & Chr(8), "")

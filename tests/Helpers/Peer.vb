@@ -4,7 +4,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' A scripted telnet peer made in the test: listens on address:port, sends greeting to every
-''' session, answers each line it receives with answer(line) followed by the "/ # " prompt, and
+''' session, answers each line it receives with answer(line) (by default the "/ # " prompt), and
 ''' keeps the lines and the option negotiation (IAC verb option) that it receives.
 ''' </summary>
 Public Class Peer
@@ -18,7 +18,7 @@ Public Class Peer
 
     Public Sub New(ByVal address As String, ByVal port As Integer, ByVal greeting() As Byte, Optional ByVal answer As Func(Of String, String) = Nothing)
         Me.greeting = greeting
-        Me.answer = If(answer, Function(l) "")
+        Me.answer = If(answer, Function(l) "/ # ")
         listener = New TcpListener(IPAddress.Parse(address), port)
         listener.Start()
         Dim t As New Thread(AddressOf Accept)
@@ -27,7 +27,7 @@ Public Class Peer
     End Sub
 
     Public Shared Function Bytes(ByVal text As String) As Byte()
-        Return Text.Encoding.ASCII.GetBytes(text)
+        Return System.Text.Encoding.ASCII.GetBytes(text)
     End Function
 
     Public ReadOnly Property Port As Integer
@@ -52,7 +52,7 @@ Public Class Peer
         Try
             Dim stream As NetworkStream = client.GetStream()
             stream.Write(greeting, 0, greeting.Length)
-            Dim line As New Text.StringBuilder
+            Dim line As New System.Text.StringBuilder
             Do
                 Dim b As Integer = stream.ReadByte()
                 If b < 0 Then Exit Do
@@ -64,7 +64,7 @@ Public Class Peer
                     SyncLock Lines
                         Lines.Add(line.ToString())
                     End SyncLock
-                    Dim reply() As Byte = Bytes(answer(line.ToString()) & "/ # ")
+                    Dim reply() As Byte = Bytes(answer(line.ToString()))
                     line.Clear()
                     stream.Write(reply, 0, reply.Length)
                 ElseIf b <> 13 Then
