@@ -21,5 +21,5 @@ trap 'kill $rpid $wpid' EXIT
 echo "Receiver stand-in root: $work/receiver (logs in $work)"
 [ -f "$out/mini-instalator.ini" ] || printf 'PL\r\nadresip=%s\r\n' "$addr" > "$out/mini-instalator.ini"
 cd "$out"
-export MONO_IOMAP=all http_proxy=http://$addr:8080/ Temp=$work
+export MONO_IOMAP=all LANG=pl_PL.UTF-8 http_proxy=http://$addr:8080/ Temp=$work
 if [ -n "$DISPLAY" ]; then mono miniubootinstalator.exe; else xvfb-run -a mono miniubootinstalator.exe; fi

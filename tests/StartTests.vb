@@ -33,4 +33,33 @@ Public Class StartTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Start_offers_a_newer_version_and_downloads_its_zip()
+        Dim site As String = Inputs.NewFolder()
+        Directory.CreateDirectory(site & "/updates.example/browse.aspx/UFS-910")
+        File.WriteAllText(site & "/updates.example/browse.aspx/UFS-910/Narzędzia",
+                          "<html><div id=""dvContainer""><a href=""http://public.bay.livefilestore.com/y1p/Mini-uboot 1.10.zip?download&psid=1"">Mini-uboot 1.10.zip</a></div></html>")
+        Directory.CreateDirectory(site & "/public.bay.livefilestore.com/y1p")
+        File.WriteAllText(site & "/public.bay.livefilestore.com/y1p/Mini-uboot 1.10.zip", "ZIP OF 1.10")
+        Dim target As String = Path.Combine(Inputs.NewFolder(), "new.zip")
+        Using web = StandIn.Web(site)
+            Ui.Run(Sub()
+                       Ui.Reply("Wersja dostępna: 1.10", DialogResult.Yes)
+                       Ui.Reply("Zapisz do:", target)
+                       Program.Start()
+                   End Sub)
+        End Using
+        Assert.Equal("ZIP OF 1.10", File.ReadAllText(target))
+    End Sub
+
+    <Fact>
+    Public Sub Exit_closes_the_program()
+        Ui.Run(Sub()
+                   Program.Start()
+                   Dim window = Main()
+                   window.Buttonexit.PerformClick()
+                   Assert.True(window.IsDisposed)
+               End Sub)
+    End Sub
+
 End Class

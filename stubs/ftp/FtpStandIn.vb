@@ -11,7 +11,10 @@ Module FtpStandIn
         root = Path.GetFullPath(args(0)).TrimEnd("/"c)
         address = IPAddress.Parse(args(1))
         Dim listener As New TcpListener(address, If(args.Length > 2, CInt(args(2)), 21))
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
+        Console.WriteLine("listening on " & listener.LocalEndpoint.ToString())
+        Console.Out.Flush()
         Do
             Dim client As TcpClient = listener.AcceptTcpClient()
             Dim t As New Thread(Sub() Serve(client))

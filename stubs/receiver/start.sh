@@ -3,7 +3,7 @@
 # run). It builds the receiver's root folder ROOT (which must not exist yet) from root/ here and
 # Debian's busybox-static, then runs busybox telnetd on ADDRESS:23, chrooted in new mount and pid
 # namespaces so that nothing the program sends reaches this machine, and the FTP stand-in on
-# ADDRESS:21 serving ROOT. Runs until SIGTERM, then ends both.
+# ADDRESS:21 serving ROOT. Prints "ready" once both listen; runs until SIGTERM, then ends both.
 # Usage: start.sh ROOT [ADDRESS]   (ADDRESS defaults to 127.0.0.2)
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
@@ -30,5 +30,9 @@ unshare --mount --pid --fork --kill-child /bin/sh -c '
 tpid=$!
 mono "$here/../ftp/bin/ftp.exe" "$root" "$addr" &
 fpid=$!
-trap 'kill -KILL $tpid; kill $fpid; wait 2> /dev/null; exit 0' TERM INT
+# The telnetd goes with its namespace; the next stand-in on this address waits for its port.
+trap 'kill -KILL $tpid; kill $fpid; wait 2> /dev/null
+      while ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done; exit 0' TERM INT
+until ss -ltn | grep -q " $addr:21 " && ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done
+echo ready
 wait

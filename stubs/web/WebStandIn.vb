@@ -9,7 +9,10 @@ Module WebStandIn
     Sub Main(ByVal args() As String)
         folder = Path.GetFullPath(args(0))
         Dim listener As New TcpListener(IPAddress.Parse(args(1)), CInt(args(2)))
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
         listener.Start()
+        Console.WriteLine("listening on " & listener.LocalEndpoint.ToString())
+        Console.Out.Flush()
         Do
             Dim client As TcpClient = listener.AcceptTcpClient()
             Dim t As New Thread(Sub() Serve(client))

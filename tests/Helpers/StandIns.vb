@@ -1,10 +1,7 @@
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The stand-ins for a test: the receiver (stubs/receiver/start.sh, a fresh root folder each time)
 ''' and the web (stubs/web, serving a folder of the test's), on 127.0.0.3; each ended by its
-''' process id. The program reaches the web through http_proxy and keeps its temporary file in
-''' Temp, both set here before its first request.
+''' process id. The program reaches the web through http_proxy, which Ui sets before any test.
 ''' </summary>
 Public Class StandIn
     Implements IDisposable
@@ -14,11 +11,6 @@ Public Class StandIn
     Public ReadOnly Root As String
     Private ReadOnly started As Process
 
-    Shared Sub New()
-        Environment.SetEnvironmentVariable("http_proxy", "http://" & Address & ":8080/")
-        Environment.SetEnvironmentVariable("Temp", Path.GetTempPath())
-    End Sub
-
     Private Shared Function FindTop() As String
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory
         Do Until Directory.Exists(Path.Combine(d, "stubs"))
@@ -27,27 +19,28 @@ Public Class StandIn
         Return d
     End Function
 
-    Private Sub New(ByVal program As String, ByVal args As String, ByVal root As String, ByVal port As Integer)
+    ''' <summary>Starts program and waits for the line holding ready, which says it listens.</summary>
+    Private Sub New(ByVal program As String, ByVal args As String, ByVal root As String, ByVal ready As String)
         Me.Root = root
         started = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        For i = 1 To 100
-            Try
-                Using c As New TcpClient(Address, port)
-                End Using
-                Exit For
-            Catch ex As SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
+        Dim line As String
+        Do
+            line = started.StandardOutput.ReadLine()
+        Loop Until line Is Nothing OrElse line.Contains(ready)
+        Dim drain As New Threading.Thread(Sub() started.StandardOutput.ReadToEnd())
+        drain.IsBackground = True
+        drain.Start()
     End Sub
 
     ''' <summary>Starts the receiver stand-in with its initial state.</summary>
     Public Shared Function Receiver() As StandIn
         Dim root As String = Path.Combine(Path.GetTempPath(), "receiver-" & Guid.NewGuid().ToString("N"))
-        Dim r As New StandIn("bash", Top & "/stubs/receiver/start.sh " & root & " " & Address, root, 23)
-        Using c As New TcpClient(Address, 21)
-        End Using
-        Return r
+        Return New StandIn("bash", Top & "/stubs/receiver/start.sh " & root & " " & Address, root, "ready")
+    End Function
+
+    ''' <summary>Starts the FTP stand-in alone, serving root.</summary>
+    Public Shared Function Ftp(ByVal root As String) As StandIn
+        Return New StandIn("mono", Top & "/stubs/ftp/bin/ftp.exe " & root & " " & Address, root, "listening")
     End Function
 
     ''' <summary>Starts the web stand-in serving folder (FOLDER/HOST/PATH).</summary>
@@ -65,7 +58,7 @@ Public Class StandIn
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Process.Start("kill", started.Id.ToString()).WaitForExit()
+        Process.Start(New ProcessStartInfo("kill", started.Id.ToString()) With {.UseShellExecute = False}).WaitForExit()
         started.WaitForExit(10000)
         Directory.Delete(Root, True)
     End Sub

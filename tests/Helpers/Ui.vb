@@ -10,10 +10,21 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
 
+    ''' <summary>
+    ''' The program reaches the web only through the web stand-in, and keeps the temporary file of
+    ''' its downloads in Temp; both are set before any test runs the program.
+    ''' </summary>
+    Private ReadOnly environmentSet As Boolean = SetEnvironment()
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private uiThread As Thread
     Private ReadOnly replies As New List(Of KeyValuePair(Of String, Queue(Of Object)))
     Public ReadOnly Seen As New List(Of String)
+
+    Private Function SetEnvironment() As Boolean
+        Environment.SetEnvironmentVariable("http_proxy", "http://" & StandIn.Address & ":8080/")
+        Environment.SetEnvironmentVariable("Temp", Path.GetTempPath())
+        Return True
+    End Function
 
     ''' <summary>Runs body on the forms' thread and waits for it; its exception is rethrown.</summary>
     Public Sub Run(ByVal body As Action)
@@ -85,6 +96,9 @@ Public Module Ui
     Private ReadOnly answered As New HashSet(Of Form)
     Private Sub AnswerOpenDialogs(ByVal sender As Object, ByVal e As EventArgs)
         Try
+            ' A dialog's form may be shown again later (a file dialog keeps its form), so it is
+            ' answered again once it has been hidden.
+            answered.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
                 If Not form.Modal OrElse Not form.Visible OrElse Not answered.Add(form) Then Continue For
                 Dim kind As String = form.GetType().FullName
@@ -99,10 +113,9 @@ Public Module Ui
                 Dim buttons = AllControls(form).OfType(Of Button)().ToList()
                 Dim boxes = AllControls(form).Where(Function(c) TypeOf c Is TextBox OrElse (c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).ToList()
                 If kind.Contains("MessageBox") Then
-                    Dim wanted As DialogResult = If(reply IsNot Nothing, CType(reply, DialogResult), DialogResult.No)
-                    Dim b = buttons.FirstOrDefault(Function(x) x.DialogResult = wanted)
-                    If b Is Nothing Then b = buttons.FirstOrDefault(Function(x) x.DialogResult = DialogResult.OK)
-                    If b Is Nothing Then b = buttons.First()
+                    Dim wanted As String = If(reply IsNot Nothing, CType(reply, DialogResult), DialogResult.No).ToString()
+                    Dim b = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = wanted)
+                    If b Is Nothing Then b = buttons.Single(Function(x) x.Text.Replace("&", "") = "OK")
                     b.PerformClick()
                 ElseIf reply IsNot Nothing AndAlso boxes.Count > 0 Then
                     boxes.Last().Text = CStr(reply)

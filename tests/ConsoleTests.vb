@@ -1,0 +1,32 @@
+Imports miniuboot_instalator
+
+''' <summary>Job 11: the telnet console (FormMTC) against the receiver stand-in.</summary>
+Public Class ConsoleTests
+
+    <Fact>
+    Public Sub Console_lists_the_commands_sends_typed_ones_recalls_the_last_and_closes()
+        Using receiver = StandIn.Receiver()
+            Ui.Run(Sub()
+                       Program.Start()
+                       Dim console As FormMTC = Global.miniuboot_instalator.My.MyProject.Forms.FormMTC
+                       console.Show()
+                       Assert.EndsWith("/ # ", console.TextBoxmtcresponse.Text)
+                       console.ListBoxcommands.SelectedItem = "Ping komputera>>ping -c 3 <ipaddress>"
+                       Assert.Equal("ping -c 3 " & StandIn.Address, console.TextBoxMTCcommand.Text)
+                       console.TextBoxMTCcommand.Text = "echo typed > /tmp/typed"
+                       console.ButtonOK.PerformClick()
+                       Assert.Equal("", console.TextBoxMTCcommand.Text)
+                       console.GetType().GetMethod("FormMTC_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(console, {console, New KeyEventArgs(Keys.Up)})
+                       Assert.Equal("echo typed > /tmp/typed", console.TextBoxMTCcommand.Text)
+                       console.Button_standby.PerformClick()
+                       console.TextBoxMTCcommand.Text = "ls /tmp"
+                       console.ButtonOK.PerformClick()
+                       Assert.Contains("/data/bin/irsend: not found", console.TextBoxmtcresponse.Text)
+                       console.Buttonexitmtc.PerformClick()
+                       Assert.True(console.IsDisposed)
+                   End Sub)
+            Assert.Equal("typed" & vbLf, receiver.Text("/tmp/typed"))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,39 @@
+Imports miniuboot_instalator
+
+''' <summary>Job 9: "Obsługa dysku i partycji" (miniuboot_fdisk) against the receiver stand-in.</summary>
+Public Class FdiskTests
+
+    Private Shared Function Disks() As miniuboot_fdisk
+        Return Global.miniuboot_instalator.My.MyProject.Forms.miniuboot_fdisk
+    End Function
+
+    <Fact>
+    Public Sub Disk_is_listed_partitioned_formatted_and_an_image_unpacked_onto_partition_1()
+        Dim image As String = Inputs.NeutrinoImage()
+        Using receiver = StandIn.Receiver()
+            Ui.Run(Sub()
+                       Program.Start()
+                       Disks().Show()
+                       Assert.Equal("sda-rozmiar: 5 GB", Disks().ComboBox_dyski.Items(0))
+                       Disks().ComboBox_dyski.SelectedIndex = 0
+                       Assert.Equal("Dysk wymaga przygotowania pod miniuboot-a", Disks().label_status_log.Text)
+                       Assert.False(Disks().Button_rozpakuj_na_partycji1.Enabled)
+                       Disks().rozmiar4.Text = "reszta"
+                       Disks().Button_tworz_partycje_i_formatuj.PerformClick()
+                       Disks().ComboBox_dyski.SelectedIndex = -1
+                       Disks().ComboBox_dyski.SelectedIndex = 0
+                       Assert.Equal("Aktywne urządzenie: sda", Disks().label_status_log.Text)
+                       Ui.Reply("Wybierz Soft do instalacji:", image)
+                       Disks().Button_rozpakuj_na_partycji1.PerformClick()
+                       Assert.Equal("Akcje wykonane poprawnie.", Disks().label_status_log.Text)
+                       Disks().Close()
+                   End Sub)
+            Assert.Equal("/dev/sda1 vfat SWAP|/dev/sda2 ext3 MINI1|/dev/sda3 ext3 MINI2|/dev/sda4 ext3 MINI3",
+                         String.Join("|", receiver.Text("/standin/labels").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(l) l)))
+            Assert.Contains("      265072 sda2" & vbLf, receiver.Text("/proc/partitions"))
+            Assert.Equal(20000, New FileInfo(receiver.FileOf("/tmp/SWAP/usr/local/bin/neutrino")).Length)
+            Assert.False(File.Exists(receiver.FileOf("/tmp/SWAP/image.tar.gz")))
+        End Using
+    End Sub
+
+End Class
