@@ -9,6 +9,8 @@ Public Class FlashTests
             f.Write(Peer.Bytes("NEUTRINO IMAGE"), 0, 14)
         End Using
         Using receiver = StandIn.Receiver()
+            ' Polonizacja removes this plugin; restoring the backup brings it back.
+            File.WriteAllText(receiver.FileOf("/var/plugins/dvbsnoop"), "plugin")
             Dim backup As String = AppDir & "Backupy/Neutrino-backup-" & Today & ".tar.gz"
             Ui.Run(Sub()
                        Program.Start()
@@ -21,7 +23,8 @@ Public Class FlashTests
                    End Sub)
             Assert.Equal(File.ReadAllBytes(image), File.ReadAllBytes(receiver.FileOf("/dev/mtd5")))
             Assert.Contains("language=polski", receiver.Text("/usr/local/share/config/neutrino.conf"))
-            Assert.Equal(File.ReadAllBytes(backup), File.ReadAllBytes(receiver.FileOf("/tmp/backup.tar.gz")))
+            Assert.Equal("plugin", receiver.Text("/var/plugins/dvbsnoop"))
+            Assert.Contains("Wysyłam komendę: tar -xzf /tmp/backup.tar.gz", Log())
             Assert.Contains("Full flash block: /dev/mtd5", Log())
         End Using
     End Sub

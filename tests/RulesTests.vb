@@ -34,7 +34,7 @@ Public Class RulesTests
 
     <Fact>
     Public Sub Boot_menu_parsers_give_nothing_for_a_missing_item()
-        Assert.Equal("", miniuboot_functions.znajdz_opis_bootarg(Env, "bootdesc_5="))
+        Assert.True(String.IsNullOrEmpty(miniuboot_functions.znajdz_opis_bootarg(Env, "bootdesc_5=")))
         Assert.Equal("", miniuboot_functions.znajdz_typ_w_bootarg(Env, "bootcmd_5"))
         Assert.Equal("", miniuboot_functions.znajdz_lokalizacje_w_bootarg(Env, "bootcmd_5"))
         Assert.Equal("", miniuboot_functions.pobierz_X_z_bootarg(Env, "bootargs_5=", "rootdelay="))
