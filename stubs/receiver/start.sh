@@ -31,7 +31,7 @@ tpid=$!
 mono "$here/../ftp/bin/ftp.exe" "$root" "$addr" &
 fpid=$!
 # The telnetd goes with its namespace; the next stand-in on this address waits for its port.
-trap 'kill -KILL $tpid $fpid 2> /dev/null; wait 2> /dev/null
+trap 'exec 2> /dev/null; kill -KILL $tpid $fpid; wait
       while ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done; exit 0' TERM INT
 until ss -ltn | grep -q " $addr:21 " && ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done
 echo ready

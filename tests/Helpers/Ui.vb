@@ -93,21 +93,24 @@ Public Module Ui
         Return Nothing
     End Function
 
-    Private ReadOnly answered As New HashSet(Of Form)
+    Private ReadOnly answered As New Dictionary(Of Form, Date)
     Private Sub AnswerOpenDialogs(ByVal sender As Object, ByVal e As EventArgs)
         Try
             ' A dialog's form may be shown again later (a file dialog keeps its form), so it is
-            ' answered again once it has been hidden.
-            answered.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
+            ' answered again once it has been hidden, or when an answer did not close it.
+            For Each f In answered.Keys.ToList()
+                If f.IsDisposed OrElse Not f.Visible OrElse Date.Now - answered(f) > TimeSpan.FromSeconds(2) Then answered.Remove(f)
+            Next
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If Not form.Modal OrElse Not form.Visible OrElse Not answered.Add(form) Then Continue For
+                If Not form.Modal OrElse Not form.Visible OrElse answered.ContainsKey(form) Then Continue For
+                answered(form) = Date.Now
                 Dim kind As String = form.GetType().FullName
                 Dim text As String = Texts(form)
                 Seen.Add(text)
                 Dim reply As Object = Answer(text)
                 If kind.StartsWith("miniuboot_instalator.") Then
                     ' A window of the program's own, opened modally: closed only when a reply names it.
-                    If reply IsNot Nothing Then form.DialogResult = DialogResult.Cancel Else answered.Remove(form)
+                    If reply IsNot Nothing Then form.DialogResult = DialogResult.Cancel
                     Continue For
                 End If
                 Dim buttons = AllControls(form).OfType(Of Button)().ToList()
