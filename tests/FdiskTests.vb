@@ -8,7 +8,7 @@ Public Class FdiskTests
     End Function
 
     <Fact>
-    Public Sub Disk_is_listed_partitioned_formatted_and_an_image_unpacked_onto_partition_1()
+    Public Sub Disk_is_listed_partitioned_formatted_and_an_image_unpacked_onto_a_partition()
         Dim image As String = Inputs.NeutrinoImage()
         Using receiver = StandIn.Receiver()
             Ui.Run(Sub()
@@ -24,13 +24,17 @@ Public Class FdiskTests
                        Disks().ComboBox_dyski.SelectedIndex = 0
                        Assert.Equal("Aktywne urządzenie: sda", Disks().label_status_log.Text)
                        Ui.Reply("Wybierz Soft do instalacji:", image)
-                       Disks().Button_rozpakuj_na_partycji1.PerformClick()
+                       Disks().Button_rozpakuj_na_partycji2.PerformClick()
                        Assert.Equal("Akcje wykonane poprawnie.", Disks().label_status_log.Text)
+                       ' Partition 1's unpack button is enabled with the others but hidden; its click
+                       ' is raised directly.
+                       GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Disks().Button_rozpakuj_na_partycji1, {EventArgs.Empty})
                        Disks().Close()
                    End Sub)
             Assert.Equal("/dev/sda1 vfat SWAP|/dev/sda2 ext3 MINI1|/dev/sda3 ext3 MINI2|/dev/sda4 ext3 MINI3",
                          String.Join("|", receiver.Text("/standin/labels").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(l) l)))
-            Assert.Contains("      265072 sda2" & vbLf, receiver.Text("/proc/partitions"))
+            Assert.Contains(" 265072 sda2" & vbLf, receiver.Text("/proc/partitions"))
+            Assert.Equal(20000, New FileInfo(receiver.FileOf("/tmp/MINI1/usr/local/bin/neutrino")).Length)
             Assert.Equal(20000, New FileInfo(receiver.FileOf("/tmp/SWAP/usr/local/bin/neutrino")).Length)
             Assert.False(File.Exists(receiver.FileOf("/tmp/SWAP/image.tar.gz")))
         End Using

@@ -22,6 +22,8 @@ ln -s mtd7 "$root/dev/mtd4"
 truncate -s 4G "$root/dev/sda"
 printf '%s\n' o n p 1 '' '' w | /bin/busybox fdisk "$root/dev/sda" > /dev/null 2>&1 || true
 touch "$root/dev/sda1"
+# A stand-in that is still ending on this address is waited for, so "ready" below is this one's.
+while ss -ltn | grep -qE " $addr:(21|23) "; do sleep 0.1; done
 unshare --mount --pid --fork --kill-child /bin/sh -c '
   mount -t devpts -o newinstance,ptmxmode=0666 devpts "$1/dev/pts"
   ln -sf pts/ptmx "$1/dev/ptmx"
@@ -30,9 +32,9 @@ unshare --mount --pid --fork --kill-child /bin/sh -c '
 tpid=$!
 mono "$here/../ftp/bin/ftp.exe" "$root" "$addr" &
 fpid=$!
-# The telnetd goes with its namespace; the next stand-in on this address waits for its port.
+# The telnetd goes with its namespace; this ends once both ports are free again.
 trap 'exec 2> /dev/null; kill -KILL $tpid $fpid; wait
-      while ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done; exit 0' TERM INT
+      while ss -ltn | grep -qE " $addr:(21|23) "; do sleep 0.1; done; exit 0' TERM INT
 until ss -ltn | grep -q " $addr:21 " && ss -ltn | grep -q " $addr:23 "; do sleep 0.1; done
 echo ready
 wait

@@ -21,7 +21,7 @@ Public Module Ui
     Public ReadOnly Seen As New List(Of String)
 
     Private Function SetEnvironment() As Boolean
-        Environment.SetEnvironmentVariable("http_proxy", "http://" & StandIn.Address & ":8080/")
+        Environment.SetEnvironmentVariable("http_proxy", "http://" & StandIn.WebAddress & ":8080/")
         Environment.SetEnvironmentVariable("Temp", Path.GetTempPath())
         Return True
     End Function
