@@ -44,7 +44,12 @@ Public Module Ui
                      End Try
                      done.Set()
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(8)) Then failure = New TimeoutException("the program did not finish")
+        If Not done.Wait(TimeSpan.FromMinutes(8)) Then
+            failure = New TimeoutException("the program did not finish")
+            ' The stuck thread is ended, so that the next test gets a thread of its own.
+            uiThread.Abort()
+            uiThread = Nothing
+        End If
         replies.Clear()
         If failure IsNot Nothing Then Throw New Exception(failure.Message & vbLf & "Dialogs seen:" & vbLf & String.Join(vbLf, Seen), failure)
         Seen.Clear()
