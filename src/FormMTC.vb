@@ -65,6 +65,9 @@ Public Class FormMTC
     Private Sub Buttonexitmtc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonexitmtc.Click
         telnetclient.WriteLine("exit")
         System.Threading.Thread.Sleep(100)
+        ' Closed before it is disposed: under Mono a dialog disposed while it is shown leaves the
+        ' window that opened it disabled.
+        Me.Close()
         Me.Dispose()
     End Sub
 
