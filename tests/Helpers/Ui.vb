@@ -10,21 +10,19 @@ Imports System.Threading
 ''' </summary>
 Public Module Ui
 
-    ''' <summary>
-    ''' The program reaches the web only through the web stand-in, and keeps the temporary file of
-    ''' its downloads in Temp; both are set before any test runs the program.
-    ''' </summary>
-    Private ReadOnly environmentSet As Boolean = SetEnvironment()
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private uiThread As Thread
     Private ReadOnly replies As New List(Of KeyValuePair(Of String, Queue(Of Object)))
     Public ReadOnly Seen As New List(Of String)
 
-    Private Function SetEnvironment() As Boolean
+    ''' <summary>
+    ''' The program reaches the web only through the web stand-in, and keeps the temporary file of
+    ''' its downloads in Temp; both are set before any test runs the program.
+    ''' </summary>
+    Sub New()
         Environment.SetEnvironmentVariable("http_proxy", "http://" & StandIn.WebAddress & ":8080/")
         Environment.SetEnvironmentVariable("Temp", Path.GetTempPath())
-        Return True
-    End Function
+    End Sub
 
     ''' <summary>Runs body on the forms' thread and waits for it; its exception is rethrown.</summary>
     Public Sub Run(ByVal body As Action)
