@@ -31,9 +31,9 @@ Module LANG
 
         ' For PL, the input text is returned unchanged.
         If SCmini.language <> "PL" Then
-            If InStr(translations_file, "msgid """ + tekst) Then
+            If InStr(translations_file, "msgid """ + tekst + """") Then
 
-                Dim pozycja = InStr(translations_file, "msgid """ + tekst)
+                Dim pozycja = InStr(translations_file, "msgid """ + tekst + """")
                 Dim wynik = Mid(translations_file, pozycja)
 
 

@@ -3,7 +3,8 @@ Imports miniuboot_instalator
 ''' <summary>Job 2: translations (LANG.translate), through the start and on their own.</summary>
 Public Class LangTests
 
-    Private Const Translations As String = "msgid ""Wyjście""" & vbLf & "msgEN ""Exit""" & vbLf
+    Private Const Translations As String = "msgid ""Wyjście""" & vbLf & "msgEN ""Exit""" & vbLf &
+        "msgid ""Pobierz plik""" & vbLf & "msgEN ""Download file""" & vbLf & "msgid ""Pobierz""" & vbLf & "msgEN ""Download""" & vbLf
 
     Private Shared Sub Clean()
         File.Delete(AppDir & "scmini.translations")
@@ -19,6 +20,8 @@ Public Class LangTests
                        Program.Start("EN" & vbCrLf & "adresip=" & StandIn.Address & vbCrLf)
                        Assert.Equal("Exit", Main().Buttonexit.Text)
                        Assert.Equal("Missing text", LANG.translate("Missing text"))
+                       Assert.Equal("", LANG.translate(""))
+                       Assert.Equal("Download", LANG.translate("Pobierz"))
                    End Sub)
         Finally
             Clean()
