@@ -28,6 +28,7 @@ Public Class FormMTC
             Do While streamreader.Peek <> -1      ' read file by one line
                 ListBoxcommands.Items.Add(streamreader.ReadLine)
             Loop
+            streamreader.Close()
         End If
     End Sub
 
@@ -63,7 +64,7 @@ Public Class FormMTC
     End Sub
 
     Private Sub Buttonexitmtc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonexitmtc.Click
-        telnetclient.WriteLine("exit")
+        telnetclient.logout()
         System.Threading.Thread.Sleep(100)
         ' Closed before it is disposed: under Mono a dialog disposed while it is shown leaves the
         ' window that opened it disabled.
@@ -73,8 +74,9 @@ Public Class FormMTC
 
     Private Sub ListBoxcommands_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxcommands.SelectedIndexChanged
         ' The command is the text after the first ">>"; for example "Info>>uname -a" gives "uname
-        ' -a".
+        ' -a". A line without ">>" is taken whole.
         TextBoxMTCcommand.Text = Mid(CStr(ListBoxcommands.SelectedItem), InStr(CStr(ListBoxcommands.SelectedItem), ">>") + 2)
+        If InStr(CStr(ListBoxcommands.SelectedItem), ">>") = 0 Then TextBoxMTCcommand.Text = CStr(ListBoxcommands.SelectedItem)
         TextBoxMTCcommand.Text = Replace(TextBoxMTCcommand.Text, "<ipaddress>", SCmini.adres_ip)
     End Sub
 

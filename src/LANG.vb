@@ -25,6 +25,8 @@ Module LANG
                     End Try
                     Writer.Close()
                     Writer = Nothing
+                    ' Kept in memory too, so the same text is appended only once.
+                    translations_file &= vbCrLf & "msgid """ + tekst + """"
                 End If
             End If
         End If

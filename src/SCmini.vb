@@ -475,7 +475,12 @@ Public Class SCmini
 
     ' Only MINI1 receives software during the install. The other partitions are filled through the
     ' unpack button.
-    rozpakuj_image_na_partycji("MINI1")
+    resp = rozpakuj_image_na_partycji("MINI1")
+    If resp = False Then
+      MsgBox("Błąd rozpakowywania softu!!!")
+      wyswietl_status("")
+      Exit Sub
+    End If
 
     'opcjonalna zmiana nazwy softu startowego
     Dim nazwa As String = InputBox("Pod jaką nazwą ma być wyświetlany soft? (max 16 liter)", "Ustawienie boot:", "Soft na MINI1")
@@ -884,7 +889,7 @@ Public Class SCmini
 
         ' The file name carries today's date, so a second backup on the same day uses the same
         ' name.
-        download_file_from_kathrein("ftp://" & adres_ip & "/%2ftmp/backup.tar.gz", BackupPath & "Neutrino-backup-" & Today & ".tar.gz")
+        download_file_from_kathrein("ftp://" & adres_ip & "/%2ftmp/backup.tar.gz", BackupPath & "Neutrino-backup-" & Replace(Today, "/", "-") & ".tar.gz")
       Case Else
 
     End Select
@@ -1027,13 +1032,12 @@ Public Class SCmini
         ' Relies on the working directory being /, set by the cd / sent at the start of this
         ' connection.
         komenda_telnet("tar -xzf /tmp/backup.tar.gz", telnet2, 0, translate("Odzyskiwanie ustawień", False), False)
+
+        wyswietl_status("")
+        MsgBox(translate("Ustawienia odzyskane. Zrestartuj tuner.", False), MsgBoxStyle.Information, tytul_aplikacji)
     End Select
 
-    wyswietl_status("Odzyskiwanie ustawień")
-    komenda_telnet("tar -xzf /tmp/backup.tar.gz", telnet2, 0, translate("Odzyskiwanie ustawień", False), False)
-
     wyswietl_status("")
-    MsgBox(translate("Ustawienia odzyskane. Zrestartuj tuner.", False), MsgBoxStyle.Information, tytul_aplikacji)
 
     Try
       telnet2.WriteLine("reboot")

@@ -7,7 +7,6 @@ Module functions
         tekst = Replace(tekst, "&#35;", "#")
         tekst = Replace(tekst, "&#36;", "$")
         tekst = Replace(tekst, "&#37;", "%")
-        tekst = Replace(tekst, "&#38;", "&")
         tekst = Replace(tekst, "&#39;", "'")
         tekst = Replace(tekst, "&#40;", "(")
         tekst = Replace(tekst, "&#41;", ")")
@@ -21,6 +20,8 @@ Module functions
         tekst = Replace(tekst, "&#61;", "=")
         tekst = Replace(tekst, "&#63;", "?")
         tekst = Replace(tekst, "&#94;", "^")
+        ' The ampersand comes last among these codes, so "&#38;#40;" gives "&#40;" and not "(".
+        tekst = Replace(tekst, "&#38;", "&")
         tekst = Replace(tekst, "^J", ",")
         tekst = Replace(tekst, "%2C", ",")
         tekst = Replace(tekst, "%c4%99", "ę")
@@ -90,7 +91,7 @@ Module functions
             write_log(LANG.translate("Upload pliku ", False) & pathfile & LANG.translate(" do ", False) & link)
             SCmini.wyswietl_status(LANG.translate("Upload pliku ", False) & plik, False)
             Dim reqStream As IO.Stream = request.GetRequestStream()
-            Dim buffer As Integer = content.Length / 100
+            Dim buffer As Integer = Math.Ceiling(content.Length / 100)
             Dim offset As Integer
             For i = 0 To 100
                 If offset + buffer > content.Length Then buffer = content.Length - offset
@@ -395,7 +396,7 @@ Module functions
                 End If
                 Dim tempFileName As String
                 tempFileName = SCmini.SaveFileDialog1.FileName
-                Pobierz_plik_do_lokalizacji(link, tempFileName)
+                If Not Pobierz_plik_do_lokalizacji(link, tempFileName) Then MsgBox(LANG.translate("Błąd pobierania pliku.", False))
 
                 Return False
             End If
@@ -425,6 +426,7 @@ Module functions
         Catch ex As Exception
             Pobierz_plik_do_lokalizacji = False
         End Try
+        webClient.Dispose()
         If Pobierz_plik_do_lokalizacji Then
             System.IO.File.Delete(plik)
             System.IO.File.Move(tymczasowy_plik, plik)
@@ -436,7 +438,7 @@ Module functions
 
         Dim WriteTo_FilePath As String
         SCmini.SaveFileDialog1.Filter = LANG.translate("Files " & rozszerzenie & "|*." & rozszerzenie & "|All files|*.*", False)
-        SCmini.SaveFileDialog1.FileName = (prefiks_nazwy_pliku & " " & Today & "." & rozszerzenie)
+        SCmini.SaveFileDialog1.FileName = (prefiks_nazwy_pliku & " " & Replace(Today, "/", "-") & "." & rozszerzenie)
         SCmini.SaveFileDialog1.Title = LANG.translate("Save to:", False)
         SCmini.SaveFileDialog1.InitialDirectory = SCmini.appPath
         If SCmini.SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
@@ -448,10 +450,11 @@ Module functions
         FileWriter = New System.IO.StreamWriter(WriteTo_FilePath, False)
         Try
             FileWriter.Write(dane_do_zapisu)
+            FileWriter.Close()
         Catch ex As Exception
             write_log("Error writing file: " & ex.Message)
+            Return False
         End Try
-        FileWriter.Close()
         FileWriter = Nothing
 
 

@@ -74,6 +74,7 @@ Public Class miniuboot
             Localresult = MsgBox("Mini uboot wyłączony. Czy chcesz go aktywować?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Obsługa uboot")
             If Localresult = vbNo Then
                 zapisz_status("Zatrzymanie na życzenie użytkownika")
+                Telnet.WriteLine("exit")
                 Exit Sub
             End If
             local_bootcmd = "a0030000"
@@ -175,10 +176,12 @@ Public Class miniuboot
             ' aborts the backup before the image is taken.
             If InStr(answer, "emu") <> 0 Then
                 MsgBox("Błąd: Usuwanie katalogu emu niepoprawne. Wychodzę...")
+                Telnet.WriteLine("exit")
                 Exit Sub
             End If
             If InStr(answer, "keys") <> 0 Then
                 MsgBox("Błąd: Usuwanie katalogu keys niepoprawne. Wychodzę...")
+                Telnet.WriteLine("exit")
                 Exit Sub
             End If
         End If
@@ -188,7 +191,8 @@ Public Class miniuboot
         komenda_telnet("touch /etc/.firstboot", Telnet, 0, "", False)
         zapisz_status("Wykonywanie kopii softu...")
 
-        ' This stays "not_exist" when neither mtd7 nor mtd5 reports the expected range.
+        ' This stays "not_exist" when neither mtd7 nor mtd5 reports the expected range; nothing
+        ' is copied then.
         local_partition = "not_exist"
         answer = komenda_telnet("cat /proc/mtd | grep mtd7", Telnet, 0, "", False)
         If InStr(answer, "0xA004.0000-0xA0FF.FFFF") <> 0 Then
@@ -202,6 +206,12 @@ Public Class miniuboot
             local_partition = "/dev/mtd5"
             write_log("Aktywna partycja: " & local_partition, True, True)
         End If
+        If local_partition = "not_exist" Then
+            MsgBox("Struktura flash-a nieznana. Soft został uruchomiony z USB, alb struktura flash-a niekompatybilna z instalatorem!!!")
+            zapisz_status("")
+            Telnet.WriteLine("exit")
+            Exit Sub
+        End If
 
         'tworzenie kopii
         komenda_telnet("dd if=" & local_partition & " of=/tmp/image.tmp", Telnet, 0, "", False)
@@ -209,10 +219,12 @@ Public Class miniuboot
         zapisz_status("Pobieranie pliku...")
         'pobranie pliku
         SCmini.SaveFileDialog1.Filter = "Wszystkie pliki|*.*"
-        SCmini.SaveFileDialog1.FileName = "Backup_" & Today & ".img"
+        SCmini.SaveFileDialog1.FileName = "Backup_" & Replace(Today, "/", "-") & ".img"
         SCmini.SaveFileDialog1.Title = "Gdzie zapisać archiwum?"
         If SCmini.SaveFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then
             MsgBox("Nie wybrano pliku, kończę pracę...")
+            komenda_telnet("rm -f /tmp/image.tmp", Telnet, 0, "", False)
+            Telnet.WriteLine("exit")
             Exit Sub
         End If
 

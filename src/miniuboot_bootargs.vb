@@ -79,6 +79,7 @@ Public Class miniuboot_bootargs
         ' Output without any "=" holds no variable, so the list stays empty and printenv keeps its
         ' earlier value.
         If InStr(printenv_output, "=") < 1 Then
+            telnet_connection.WriteLine("exit")
             Exit Sub
         End If
         ' Keeps everything before the last CRLF, so the final line of the output (the text after

@@ -42,8 +42,8 @@ Partial Public Class miniuboot_bootmenu
         ComboBoxtyp8.SelectedItem = Nothing
         ComboBoxtyp9.SelectedItem = Nothing
 
-        ' Location, delete button and medium are reset only for entries 1 to 9, so this routine
-        ' leaves those three fields of entry 0 as they are.
+        ' Entry 0 has a location but no delete button or medium.
+        ComboBoxlokalizacja0.SelectedItem = Nothing
         ComboBoxlokalizacja1.SelectedItem = Nothing
         ComboBoxlokalizacja2.SelectedItem = Nothing
         ComboBoxlokalizacja3.SelectedItem = Nothing

@@ -180,7 +180,7 @@ Partial Public Class miniuboot_bootmenu
 
         ' This ends the shell session, so every telnet query, including the partition label
         ' lookups, has to come before it.
-        zalogowanie.WriteLine("exit")
+        zalogowanie.logout()
 
         zapisz_status("oczekiwanie na użytkownika...")
     End Sub

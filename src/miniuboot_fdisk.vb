@@ -58,6 +58,10 @@ Public Class miniuboot_fdisk
             wybrane_urzadzenie = "Nie wybrano urządzenia" : GroupBox_partycje.Visible = False
         Else
             GroupBox_partycje.Visible = True : Button_tworz_partycje_i_formatuj.Enabled = True
+            ' The per-partition buttons of an earlier disk are disabled until this disk passes the
+            ' checks below.
+            Button_format_partycji1.Enabled = False : Button_format_partycji2.Enabled = False : Button_format_partycji3.Enabled = False : Button_format_partycji4.Enabled = False
+            Button_rozpakuj_na_partycji1.Enabled = False : Button_rozpakuj_na_partycji2.Enabled = False : Button_rozpakuj_na_partycji3.Enabled = False : Button_rozpakuj_na_partycji4.Enabled = False
             ' %2f encodes the leading slash, so the FTP path is the absolute /tmp rather than one
             ' under the login directory. This local shadows the field of the same name.
             Dim status_operacji As Boolean = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/findfs", SCmini.filesPath & "findfs", "root", "TUNER_PASSWORD")
@@ -73,19 +77,19 @@ Public Class miniuboot_fdisk
             ' All four partitions must exist. Otherwise only the create-and-format button is left
             ' enabled.
             If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "1") = 0 Or InStr(odpowiedz_telnetu, wybrane_urzadzenie & "2") = 0 Or InStr(odpowiedz_telnetu, wybrane_urzadzenie & "3") = 0 Or InStr(odpowiedz_telnetu, wybrane_urzadzenie & "4") = 0 Then
-                zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : Exit Sub
+                zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : tn.WriteLine("exit") : Exit Sub
             End If
             ' Each label must sit on its fixed partition number, matching the nazwa fields: SWAP
             ' on 1, MINI1 on 2, MINI2 on 3, MINI3 on 4. Any mismatch leaves the per-partition
             ' buttons disabled.
             odpowiedz_telnetu = komenda_telnet("/tmp/findfs LABEL='SWAP'", tn, 0, "", False)
-            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "1") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : Exit Sub
+            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "1") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : tn.WriteLine("exit") : Exit Sub
             odpowiedz_telnetu = komenda_telnet("/tmp/findfs LABEL='MINI1'", tn, 0, "", False)
-            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "2") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : Exit Sub
+            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "2") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : tn.WriteLine("exit") : Exit Sub
             odpowiedz_telnetu = komenda_telnet("/tmp/findfs LABEL='MINI2'", tn, 0, "", False)
-            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "3") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : Exit Sub
+            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "3") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : tn.WriteLine("exit") : Exit Sub
             odpowiedz_telnetu = komenda_telnet("/tmp/findfs LABEL='MINI3'", tn, 0, "", False)
-            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "4") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : Exit Sub
+            If InStr(odpowiedz_telnetu, wybrane_urzadzenie & "4") = 0 Then zapisz_status("Dysk wymaga przygotowania pod miniuboot-a") : tn.WriteLine("exit") : Exit Sub
 
             zapisz_status("Analiza partycji SWAP...")
             odpowiedz_telnetu = komenda_telnet("cat /proc/partitions | grep '" & wybrane_urzadzenie & "1' | awk '{print $3}'", tn, 0, "", False)
@@ -153,7 +157,7 @@ Public Class miniuboot_fdisk
         odp_telnet_all2 = komenda_telnet("mount | grep '" & wybrane_urzadzenie & "[0-9]'", tn, 0, "", False)
         ' Partitioning must not start while any partition of the disk is still mounted.
         If InStr(odp_telnet_all2, wybrane_urzadzenie) <> 0 Then
-            zapisz_status("Błąd odmontowywania partycji!!!") : Exit Sub
+            zapisz_status("Błąd odmontowywania partycji!!!") : tn.WriteLine("exit") : Exit Sub
         End If
 
 

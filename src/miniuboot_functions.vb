@@ -127,7 +127,7 @@ Module miniuboot_functions
 
             plik_image = functions.image_2_upload("All tar.gz files|*.tar.gz|All files|*.*", "Wybierz Soft do instalacji:", False)
             ' image_2_upload returns the text "false" on cancel, compared here case-insensitively.
-            If LCase(plik_image) = "false" Then Exit Sub
+            If LCase(plik_image) = "false" Then telnetclient.WriteLine("exit") : Exit Sub
             miniuboot_fdisk.zapisz_status("Czyszczenie partycji " & label_partycji & " ...")
             komenda_telnet("mkdir /tmp/" & label_partycji, telnetclient, 0, "", False)
             komenda_telnet("mount " & wybrane_urzadzenie & " /tmp/" & label_partycji, telnetclient, 0, "", False)
@@ -151,6 +151,7 @@ Module miniuboot_functions
             If ret = False Then
                 write_log(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), True, True)
                 MsgBox(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), 16, SCmini.tytul_aplikacji)
+                telnetclient.WriteLine("exit")
                 Exit Sub
             End If
 
@@ -698,6 +699,7 @@ Module miniuboot_functions
         odpowiedz_telnetu2 = komenda_telnet("/tmp/findfs LABEL='" & label_partycji & "'", telnetclient, 0, "", False)
 
         If InStr(odpowiedz_telnetu2, urzadzenie) Then formatuj_partycje_przy_instalacji = True
+        telnetclient.WriteLine("exit")
 
     End Function
 
@@ -726,6 +728,7 @@ Module miniuboot_functions
             ret = functions.upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/findfs", SCmini.filesPath & "findfs", "root", "kathrein")
             If ret = False Then
                 MsgBox("Błąd uploadu pliku, kończę pracę!!!")
+                telnetclient.WriteLine("exit")
                 Exit Function
             End If
             komenda_telnet("chmod 775 /tmp/findfs", telnetclient, 0, "", False)
@@ -747,9 +750,14 @@ Module miniuboot_functions
         If InStr(odpowiedz_telnetu, etykieta_replaced) < 1 Then
             SCmini.wyswietl_status("Formatowanie partycji...", True)
             ' Reusing the same label keeps the partition findable by label afterwards.
-            formatuj_partycje_przy_instalacji(etykieta_replaced, etykieta, "EXT3")
+            If formatuj_partycje_przy_instalacji(etykieta_replaced, etykieta, "EXT3") = False Then
+                MsgBox("Błąd formatowania partycji, kończę pracę!!!")
+                telnetclient.WriteLine("exit")
+                Exit Function
+            End If
         Else
             MsgBox("Błąd odmontowania partycji, kończę pracę!!!")
+            telnetclient.WriteLine("exit")
             Exit Function
         End If
 
@@ -766,6 +774,7 @@ Module miniuboot_functions
             odpowiedz_telnetu = komenda_telnet("mount | grep MINI", telnetclient, 0, "", False)
             If InStr(odpowiedz_telnetu, "MINIx") < 1 Then
                 translated_msgbox("Błąd montowania urządzenia. Kończę pracę...", MsgBoxStyle.Exclamation, "Błąd!!!")
+                telnetclient.WriteLine("exit")
                 rozpakuj_image_na_partycji = False
                 Exit Function
             End If
@@ -775,7 +784,7 @@ Module miniuboot_functions
 
         plik_image = functions.image_2_upload("All tar.gz files|*.tar.gz|All files|*.*", "Wybierz Soft do instalacji:", False)
         ' On cancel this returns False, because the return value has not been assigned yet.
-        If LCase(plik_image) = "false" Then Exit Function
+        If LCase(plik_image) = "false" Then telnetclient.WriteLine("exit") : Exit Function
         write_log(LANG.translate("Wybrano instalację: ", False) & plik_image, True, True)
 
         SCmini.wyswietl_status("Instalacja Neutrino...", True)
@@ -785,7 +794,7 @@ Module miniuboot_functions
         SCmini.wyswietl_status("Nagrywanie Neutrino", True)
 
         ' The archive is uploaded under its local file name, so the tar command below uses that
-        ' name.
+        ' name, single-quoted for the shell ('\'' stands for a quote in it).
         plik_compat = Mid(plik_image, InStrRev(plik_image, Path.DirectorySeparatorChar) + 1)
 
         ret = upload_with_progress("ftp://" & SCmini.adres_ip & "/%2ftmp/MINIx/" & plik_compat, plik_image, "root", "kathrein", False)
@@ -801,10 +810,14 @@ Module miniuboot_functions
 
         SCmini.wyswietl_status("Rozpakowywanie", True)
 
-        odpowiedz_telnetu = komenda_telnet("tar -xzf /tmp/MINIx/" & plik_compat & " -C /tmp/MINIx/", telnetclient, 180, LANG.translate("Rozpakowywanie ", False), False)
+        odpowiedz_telnetu = komenda_telnet("tar -xzf '/tmp/MINIx/" & Replace(plik_compat, "'", "'\''") & "' -C /tmp/MINIx/", telnetclient, 180, LANG.translate("Rozpakowywanie ", False), False)
 
-        ' This only warns; the function continues and still returns True.
-        If InStr(odpowiedz_telnetu, "invalid tar magic") Then MsgBox("Wykryto błąd invalid tar magic!!!")
+        ' An archive that tar finds invalid ends the function with False.
+        If InStr(odpowiedz_telnetu, "invalid tar magic") Then
+            MsgBox("Wykryto błąd invalid tar magic!!!")
+            telnetclient.WriteLine("exit")
+            Return False
+        End If
 
         'polonizacja
         odpowiedz_telnetu = komenda_telnet("ls /tmp/MINIx/usr/local/bin", telnetclient, 0, "", False)

@@ -131,7 +131,7 @@ Public Class neutrino_dodatki
                 tn.WriteLine("exit")
             End If
         End If
-        Return False
+        Return True
     End Function
 
     Private Sub Button_instalacja_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_instalacja.Click

@@ -35,7 +35,7 @@ Module skrypt_polonizacyjny
         gear_script += vbLf & "sed -i ""s/mounte /montuj /"" ./var/plugins/mount.so"
         gear_script += vbLf & "sed -i ""s/HDD: FEHLER!/HDD: BŁĄD!/"" ./var/plugins/mount.so"
         gear_script += vbLf & "sed -i ""s/Mounts nach \/hdd aufgehoben und \/var\/etc\/automount\.conf entfernt\./Montuje do \/hdd oraz aktywuje \/var\/etc\/automount\.conf/"" ./var/plugins/mount.so"
-        gear_script += vbLf & "sed -i ""s/Es wurden $NR Partitionen gefunden/Znaleziono $NR partycji/"" ./var/plugins/mount.so"
+        gear_script += vbLf & "sed -i ""s/Es wurden \$NR Partitionen gefunden/Znaleziono \$NR partycji/"" ./var/plugins/mount.so"
         gear_script += vbLf & "sed -i ""s/Welche davon soll gemountet werden/Którą chcesz zamontować/"" ./var/plugins/mount.so"
 
         gear_script += vbLf & "echo Kasujemy zbedne rzeczy"

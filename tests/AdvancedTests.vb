@@ -53,6 +53,18 @@ Public Class AdvancedTests
             Assert.False(Directory.Exists(receiver.FileOf("/var/keys")))
             Assert.True(File.Exists(receiver.FileOf("/etc/.firstboot")))
             Assert.False(File.Exists(receiver.FileOf("/tmp/image.tmp")))
+            ' Without the full flash's range in /proc/mtd nothing is copied and no success is shown.
+            File.WriteAllText(receiver.FileOf("/proc/mtd"), "dev:    size   erasesize  name" & vbLf & "mtd5: 00fc0000 00020000 ""Full""" & vbLf)
+            Ui.Run(Sub()
+                       Advanced().Show()
+                       Ui.Reply("czystą", DialogResult.Yes)
+                       Ui.Reply("Gdzie zapisać archiwum?", target & ".2")
+                       Advanced().Button_backup.PerformClick()
+                       Assert.Contains(Ui.Seen, Function(t) t.Contains("Struktura flash-a nieznana"))
+                       Assert.Equal("", Advanced().Label_status.Text)
+                       Advanced().Close()
+                   End Sub)
+            Assert.False(File.Exists(target & ".2"))
         End Using
     End Sub
 

@@ -11,6 +11,7 @@ Public Class FdiskTests
     Public Sub Disk_is_listed_partitioned_formatted_and_an_image_unpacked_onto_a_partition()
         Dim image As String = Inputs.NeutrinoImage()
         Using receiver = StandIn.Receiver()
+            File.AppendAllText(receiver.FileOf("/proc/partitions"), "   8       16    1048576 sdb" & vbLf)
             Ui.Run(Sub()
                        Program.Start()
                        Disks().Show()
@@ -29,6 +30,10 @@ Public Class FdiskTests
                        ' Partition 1's unpack button is enabled with the others but hidden; its click
                        ' is raised directly.
                        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Disks().Button_rozpakuj_na_partycji1, {EventArgs.Empty})
+                       ' A second disk without the layout leaves none of the first disk's partition buttons enabled.
+                       Disks().ComboBox_dyski.SelectedIndex = 1
+                       Assert.Equal("Dysk wymaga przygotowania pod miniuboot-a", Disks().label_status_log.Text)
+                       Assert.False(Disks().Button_format_partycji2.Enabled Or Disks().Button_rozpakuj_na_partycji2.Enabled)
                        Disks().Close()
                    End Sub)
             Assert.Equal("/dev/sda1 vfat SWAP|/dev/sda2 ext3 MINI1|/dev/sda3 ext3 MINI2|/dev/sda4 ext3 MINI3",

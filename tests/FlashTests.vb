@@ -24,7 +24,7 @@ Public Class FlashTests
             Assert.Equal(File.ReadAllBytes(image), File.ReadAllBytes(receiver.FileOf("/dev/mtd5")))
             Assert.Contains("language=polski", receiver.Text("/usr/local/share/config/neutrino.conf"))
             Assert.Equal("plugin", receiver.Text("/var/plugins/dvbsnoop"))
-            Assert.Contains("Wysyłam komendę: tar -xzf /tmp/backup.tar.gz", Log())
+            Assert.Single(Log().Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.Contains("Wysyłam komendę: tar -xzf /tmp/backup.tar.gz")))
             Assert.Contains("Full flash block: /dev/mtd5", Log())
         End Using
     End Sub

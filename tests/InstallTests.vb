@@ -27,6 +27,15 @@ Public Class InstallTests
                          String.Join("|", receiver.Text("/standin/labels").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).OrderBy(Function(l) l)))
             Assert.Equal(20000, New FileInfo(receiver.FileOf("/tmp/MINIx/usr/local/bin/neutrino")).Length)
             Assert.Contains("language=polski", receiver.Text("/tmp/MINIx/usr/local/share/config/neutrino.conf"))
+            ' An install whose unpack onto MINI1 fails (no image chosen) stops there and reports it.
+            Ui.Run(Sub()
+                       Ui.Reply("Czy chcesz kontynuować?", DialogResult.Yes)
+                       Ui.Reply("Czy we flashu jest Neutrino?", DialogResult.Yes)
+                       Ui.Reply("Na pewno chcesz to zrobić?", DialogResult.Yes)
+                       Main().Button_instalacja.PerformClick()
+                       Assert.Contains(Ui.Seen, Function(t) t.Contains("Błąd rozpakowywania softu!!!"))
+                       Assert.DoesNotContain(Ui.Seen, Function(t) t.Contains("Instalacja softu zakończona"))
+                   End Sub)
         End Using
     End Sub
 

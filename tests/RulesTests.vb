@@ -123,7 +123,8 @@ Public Class RulesTests
         Dim root As String = Inputs.NewFolder()
         Directory.CreateDirectory(root & "/tmp")
         Dim local As String = Path.Combine(Inputs.NewFolder(), "tool.bin")
-        File.WriteAllText(local, Inputs.Noise(7000))
+        ' 1049 bytes: a hundredth rounds down to 10, and 101 such chunks would fall short of the file.
+        File.WriteAllText(local, Inputs.Noise(1049))
         Using ftp = StandIn.Ftp(root)
             Ui.Run(Sub()
                        Main().adres_ip = StandIn.Address

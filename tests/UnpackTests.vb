@@ -3,7 +3,9 @@ Public Class UnpackTests
 
     <Fact>
     Public Sub Unpack_formats_the_accepted_MINI_partition_and_unpacks_the_image_there()
-        Dim image As String = Inputs.NeutrinoImage()
+        ' A name with a space, which the tar command on the receiver must keep whole.
+        Dim image As String = Path.Combine(Inputs.NewFolder(), "Neutrino image.tar.gz")
+        File.Copy(Inputs.NeutrinoImage(), image)
         Using receiver = StandIn.Receiver()
             ' A stick that the install has prepared: four partitions, labelled.
             File.WriteAllText(receiver.FileOf("/standin/labels"), "/dev/sda1 vfat SWAP" & vbLf & "/dev/sda2 ext3 MINI1" & vbLf & "/dev/sda3 ext3 MINI2" & vbLf & "/dev/sda4 ext3 MINI3" & vbLf)

@@ -62,6 +62,7 @@ Namespace MinimalisticTelnet
         Public Function logout()
             WriteLine("exit")
             System.Threading.Thread.Sleep(TimeOutMs)
+            If tcpSocket IsNot Nothing Then tcpSocket.Close()
             tcpSocket = Nothing
         End Function
         ''' <summary>
@@ -73,27 +74,27 @@ Namespace MinimalisticTelnet
         ''' <returns>login string</returns>
         Public Function Login(ByVal Username As String, ByVal Password As String, ByVal LoginTimeOutMs As Integer) As String
             Dim oldTimeout As Integer = TimeOutMs
-            ' Read and WriteLine use this value during login; the early returns leave it in place
-            ' instead of restoring oldTimeout.
+            ' Read and WriteLine use this value during login; every return restores oldTimeout.
             TimeOutMs = LoginTimeOutMs
             Dim s As String = Read()
             ' For strings, = Nothing is also true for "", so an empty reply counts as no answer.
             If s = Nothing Then
                 errorreadingtelnet = True
+                TimeOutMs = oldTimeout
                 Return "Błąd łączenia poprzez telnet: brak odpowiedzi"
             End If
 
             ' A prompt ending in "#" means a shell is already open, so the user name is skipped;
             ' ":" is taken as the login prompt.
             If Not s.TrimEnd().EndsWith("#") Then  'linksys login
-                If Not s.TrimEnd().EndsWith(":") Then Return "Błąd łączenia poprzez telnet: no login prompt"
+                If Not s.TrimEnd().EndsWith(":") Then TimeOutMs = oldTimeout : Return "Błąd łączenia poprzez telnet: no login prompt"
                 WriteLine(Username)
             End If
 
             System.Threading.Thread.Sleep(LoginTimeOutMs)
             s &= Read()
             If Not s.TrimEnd().EndsWith("#") Then
-                If Not s.TrimEnd().EndsWith(":") Then Return s & vbCrLf & "Błąd łączenia poprzez telnet: no password prompt"
+                If Not s.TrimEnd().EndsWith(":") Then TimeOutMs = oldTimeout : Return s & vbCrLf & "Błąd łączenia poprzez telnet: no password prompt"
                 WriteLine(Password)
             End If
 
@@ -183,7 +184,7 @@ Namespace MinimalisticTelnet
                         Select Case inputverb
                             Case 255
                                 'literal char 255
-                                sb.Append(inputverb)
+                                sb.Append(Chr(inputverb))
                                 Exit Select
                             Case 251, 252, 253, 254 ' WILL/WON'T/DO/DON'T
                                 Dim inputoption As Integer = tcpSocket.GetStream().ReadByte()
