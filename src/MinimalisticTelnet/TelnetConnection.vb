@@ -109,8 +109,7 @@ Namespace MinimalisticTelnet
         ''' <param name="cmd">command text</param>
         ''' <returns>true if command was sent</returns>
         Public Function WriteLine(ByVal cmd As String) As Boolean
-            Dim status As Boolean = True
-            status = Write(cmd & vbLf)
+            Dim status As Boolean = Write(cmd & vbLf)
             ' Every sent line blocks the caller for TimeOutMs.
             System.Threading.Thread.Sleep(TimeOutMs)
             Return status
@@ -176,29 +175,29 @@ Namespace MinimalisticTelnet
                 Select Case input
                     Case -1
                         Exit Select
-                    Case 255 ' if its 255 then its a command of sorts
+                    Case Verbs.IAC ' if its 255 then its a command of sorts
                         Dim inputverb As Integer = tcpSocket.GetStream().ReadByte()
                         If inputverb = -1 Then
                             Exit Select
                         End If
                         Select Case inputverb
-                            Case 255
+                            Case Verbs.IAC
                                 'literal char 255
                                 sb.Append(Chr(inputverb))
                                 Exit Select
-                            Case 251, 252, 253, 254 ' WILL/WON'T/DO/DON'T
+                            Case Verbs.WILL, Verbs.WONT, Verbs.DO, Verbs.DONT
                                 Dim inputoption As Integer = tcpSocket.GetStream().ReadByte()
                                 If inputoption = -1 Then
                                     Exit Select
                                 End If
-                                tcpSocket.GetStream().WriteByte(255)
+                                tcpSocket.GetStream().WriteByte(Verbs.IAC)
                                 ' Option 3 (suppress go-ahead) is accepted: DO gets WILL, anything
                                 ' else gets DO. Other options are refused: DO gets WON'T, anything
                                 ' else gets DON'T; for example 255 253 24 gets 255 252 24.
-                                If inputoption = 3 Then
-                                    tcpSocket.GetStream().WriteByte(If(inputverb = 253, CByte(251), CByte(253)))
+                                If inputoption = Options.SGA Then
+                                    tcpSocket.GetStream().WriteByte(If(inputverb = Verbs.DO, Verbs.WILL, Verbs.DO))
                                 Else
-                                    tcpSocket.GetStream().WriteByte(If(inputverb = 253, CByte(252), CByte(254)))
+                                    tcpSocket.GetStream().WriteByte(If(inputverb = Verbs.DO, Verbs.WONT, Verbs.DONT))
                                 End If
                                 tcpSocket.GetStream().WriteByte(CByte(inputoption))
                                 Exit Select
