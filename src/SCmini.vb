@@ -507,7 +507,7 @@ Public Class SCmini
   ''' <summary>
   ''' Opens the advanced-options form modally.
   ''' </summary>
-  Private Sub Button_backup_restore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_advanced.Click
+  Private Sub Button_advanced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_advanced.Click
     miniuboot.ShowDialog()
   End Sub
 

@@ -22,14 +22,14 @@ Public Class miniuboot
         Dim Localresult As MsgBoxResult
         Dim local_bootcmd As String
         Dim local_bootcmd_backup As String
-        Dim error_status As Boolean
+        Dim upload_succeeded As Boolean
 
 
         'upload pliku helper.tar.gz
         zapisz_status("Nagrywanie pliku helper.app...")
         ' A failed upload ends the handler before any telnet session is opened.
-        error_status = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/helper.tar.gz", SCmini.filesPath & "helper.app", "root", "kathrein")
-        If error_status = False Then
+        upload_succeeded = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/helper.tar.gz", SCmini.filesPath & "helper.app", "root", "kathrein")
+        If upload_succeeded = False Then
             MsgBox("Błąd uploadu pliku, kończę pracę!!!")
             Exit Sub
         End If

@@ -13,7 +13,7 @@ Partial Public Class miniuboot_bootmenu
     ''' </summary>
     Private Sub Buttonpobierz_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Buttonpobierz.Click
         Dim wynik, pobrane_dane As String
-        Dim ponowic As Boolean
+        Dim upload_succeeded As Boolean
         ' Resets the form first, as the Load handler does, so nothing from an earlier read is left
         ' in rows the new environment leaves empty.
         czysc_ustawienia()
@@ -21,31 +21,31 @@ Partial Public Class miniuboot_bootmenu
         ' %2f encodes a leading slash, so the upload lands in the absolute /tmp and not in a
         ' folder under the FTP login directory. The local bootargs.tar.gz is stored remotely as
         ' helper.tar.gz, the name the tar command below expects.
-        ponowic = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/helper.tar.gz", SCmini.filesPath & "bootargs.tar.gz", "root", "kathrein")
+        upload_succeeded = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/helper.tar.gz", SCmini.filesPath & "bootargs.tar.gz", "root", "kathrein")
         ' Stop before logging in when the upload fails, because the telnet steps depend on the
         ' uploaded archive.
-        If Not ponowic Then
+        If Not upload_succeeded Then
             MsgBox("Błąd uploadu pliku, kończę pracę!!!")
             Exit Sub
         End If
 
 
         zapisz_status("Logowanie do tunera...")
-        Dim zalogowanie As New TelnetConnection(SCmini.adres_ip, 23)
-        wynik = zalogowanie.Login("root", "kathrein", 350)
+        Dim telnetclient As New TelnetConnection(SCmini.adres_ip, 23)
+        wynik = telnetclient.Login("root", "kathrein", 350)
         write_log(LANG.translate("Status podłączenia: ", False) & wynik, True, True)
         wynik = ""
         pobrane_dane = ""
         zapisz_status("Pobieranie danych...")
         ' The archive is unpacked from the root directory, so its paths must resolve to
         ' /tmp/fw_printenv for the call below to find it.
-        komenda_telnet("cd /", zalogowanie, 0, "", False)
+        komenda_telnet("cd /", telnetclient, 0, "", False)
         ' With ";" the archive is removed even when tar fails, so a failed unpack cannot be
         ' retried without uploading again.
-        komenda_telnet("tar xzf /tmp/helper.tar.gz ; rm /tmp/helper.tar.gz", zalogowanie, 0, "", False)
+        komenda_telnet("tar xzf /tmp/helper.tar.gz ; rm /tmp/helper.tar.gz", telnetclient, 0, "", False)
 
 
-        pobrane_dane = komenda_telnet("/tmp/fw_printenv", zalogowanie, 0, "", False)
+        pobrane_dane = komenda_telnet("/tmp/fw_printenv", telnetclient, 0, "", False)
         ' Keeps everything up to and including the last carriage return and drops whatever follows
         ' it. Example: "a=1\r\nb=2\r\n# " has its last CR at position 9, so the result is
         ' "a=1\r\nb=2\r". With no CR at all, InStrRev gives 0 and printenv becomes empty.
@@ -94,19 +94,19 @@ Partial Public Class miniuboot_bootmenu
         ComboBoxlokalizacja9.SelectedItem = miniuboot_functions.znajdz_lokalizacje_w_bootarg(printenv, "bootcmd_9")
 
         'nazwa partycji
-        nazwa_partycji0.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja0.SelectedItem, zalogowanie)
+        nazwa_partycji0.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja0.SelectedItem, telnetclient)
         ' The locations must already be set, because each label lookup reads them. The telnet
         ' session must still be open, because the lookups use it. It is only closed by the exit
         ' command below.
-        nazwa_partycji1.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja1.SelectedItem, zalogowanie)
-        nazwa_partycji2.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja2.SelectedItem, zalogowanie)
-        nazwa_partycji3.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja3.SelectedItem, zalogowanie)
-        nazwa_partycji4.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja4.SelectedItem, zalogowanie)
-        nazwa_partycji5.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja5.SelectedItem, zalogowanie)
-        nazwa_partycji6.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja6.SelectedItem, zalogowanie)
-        nazwa_partycji7.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja7.SelectedItem, zalogowanie)
-        nazwa_partycji8.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja8.SelectedItem, zalogowanie)
-        nazwa_partycji9.Text = miniuboot_functions.znadz_etykiete(ComboBoxlokalizacja9.SelectedItem, zalogowanie)
+        nazwa_partycji1.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja1.SelectedItem, telnetclient)
+        nazwa_partycji2.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja2.SelectedItem, telnetclient)
+        nazwa_partycji3.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja3.SelectedItem, telnetclient)
+        nazwa_partycji4.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja4.SelectedItem, telnetclient)
+        nazwa_partycji5.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja5.SelectedItem, telnetclient)
+        nazwa_partycji6.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja6.SelectedItem, telnetclient)
+        nazwa_partycji7.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja7.SelectedItem, telnetclient)
+        nazwa_partycji8.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja8.SelectedItem, telnetclient)
+        nazwa_partycji9.Text = miniuboot_functions.znajdz_etykiete(ComboBoxlokalizacja9.SelectedItem, telnetclient)
 
 
         'pobieranie danych o rootdelay
@@ -180,7 +180,7 @@ Partial Public Class miniuboot_bootmenu
 
         ' This ends the shell session, so every telnet query, including the partition label
         ' lookups, has to come before it.
-        zalogowanie.logout()
+        telnetclient.logout()
 
         zapisz_status("oczekiwanie na użytkownika...")
     End Sub
