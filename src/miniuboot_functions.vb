@@ -36,7 +36,7 @@ Module miniuboot_functions
         Dim parametry_formatowania As String = "-n '" & label_partycji & "' "
         Dim ret As Boolean
         Dim telnetclient As miniuboot_instalator.MinimalisticTelnet.TelnetConnection
-        Dim random As Integer
+        Dim i As Integer
         Dim plik_image As String
 
         If typ_partycji = "EXT3" Then skrypt_formatujacy = "mkfs.ext3"
@@ -94,7 +94,7 @@ Module miniuboot_functions
             ' There are at most six passes (5 down to 0). Each pass unmounts one mount point of
             ' the device, so a device mounted in several places is released one mount at a time.
             ' The loop ends early once grep no longer shows the device.
-            For random = 5 To 0 Step -1
+            For i = 5 To 0 Step -1
                 odpowiedz_telnetu2 = komenda_telnet("mount | grep '" & wybrane_urzadzenie & "'", telnetclient, 0, "", False)
                 If InStr(odpowiedz_telnetu2, wybrane_urzadzenie) = 0 Then Exit For
                 odpowiedz_telnetu2 = komenda_telnet("mount | grep '" & wybrane_urzadzenie & "' | awk '{print $3}'", telnetclient, 0, "", False)
@@ -150,7 +150,7 @@ Module miniuboot_functions
             ret = upload_with_progress("ftp://" & SCmini.adres_ip & "/%2ftmp/" & label_partycji & "/image.tar.gz", plik_image, "root", "kathrein", True)
             If ret = False Then
                 write_log(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), True, True)
-                MsgBox(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), 16, SCmini.tytul_aplikacji)
+                MsgBox(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), MsgBoxStyle.Critical, SCmini.tytul_aplikacji)
                 telnetclient.WriteLine("exit")
                 Exit Sub
             End If
@@ -182,7 +182,7 @@ Module miniuboot_functions
 
         Dim wyjscie_telnetu As String
         Dim flaga_partycja_utworzona As Boolean
-        Dim random As Integer
+        Dim i As Integer
 
         If Not telnetclient.IsConnected Then Return False
 
@@ -236,7 +236,7 @@ Module miniuboot_functions
 
                 ' This polls up to eleven times, one second apart, and stops as soon as "#"
                 ' appears in the accumulated output.
-                For random = 0 To 10
+                For i = 0 To 10
                     System.Threading.Thread.Sleep(1000)
                     wyjscie_telnetu = wyjscie_telnetu & telnetclient.Read
                     If (InStr(wyjscie_telnetu, "#")) Then Exit For
@@ -332,7 +332,7 @@ Module miniuboot_functions
 
     End Function
 
-    Function znadz_etykiete(ByVal sdXY As String, ByRef telnetclient As miniuboot_instalator.MinimalisticTelnet.TelnetConnection) As String
+    Function znajdz_etykiete(ByVal sdXY As String, ByRef telnetclient As miniuboot_instalator.MinimalisticTelnet.TelnetConnection) As String
         sdXY = LCase(sdXY)
         Dim etykieta As String
 
@@ -352,7 +352,7 @@ Module miniuboot_functions
         ' output was discarded.
         If etykieta = "" Then etykieta = "Nie znaleziono :-("
 
-        znadz_etykiete = etykieta
+        znajdz_etykiete = etykieta
     End Function
 
     Function znajdz_lokalizacje_w_bootarg(ByVal tekst As String, ByVal szukany_tekst As String) As String
@@ -457,7 +457,7 @@ Module miniuboot_functions
         Message = "Argumenty dla tego bootitem zawierają opcję usbwait123. Jest ona niekompatybilna z niektórymi kernelami." & vbNewLine
         Message &= "Niektóre softy mogą się nie uruchamiać."
 
-        MsgBox(Message, 48, Title)
+        MsgBox(Message, MsgBoxStyle.Exclamation, Title)
 
     End Sub
 
@@ -710,10 +710,10 @@ Module miniuboot_functions
     Public Function rozpakuj_image_na_partycji(ByVal etykieta As String) As Boolean
 
         Dim plik_image As String
-        Dim plik_compat As String
+        Dim nazwa_pliku As String
         Dim odpowiedz_logowania As String
         Dim ret As Boolean
-        Dim etykieta_replaced As String
+        Dim urzadzenie As String
 
         Dim telnetclient As miniuboot_instalator.MinimalisticTelnet.TelnetConnection
 
@@ -738,19 +738,19 @@ Module miniuboot_functions
         ' The device path is the text before the last line feed, with CR and LF removed.
         odpowiedz_telnetu = Mid(odpowiedz_telnetu, 1, InStrRev(odpowiedz_telnetu, vbLf) - 1)
         odpowiedz_telnetu = Replace(odpowiedz_telnetu, vbCr, "")
-        etykieta_replaced = Replace(odpowiedz_telnetu, vbLf, "")
+        urzadzenie = Replace(odpowiedz_telnetu, vbLf, "")
 
-        SCmini.wyswietl_status("Odmontowywanie partycji " & etykieta_replaced, True)
-        odpowiedz_telnetu = komenda_telnet("mount | grep " & etykieta_replaced, telnetclient, 0, "", False)
+        SCmini.wyswietl_status("Odmontowywanie partycji " & urzadzenie, True)
+        odpowiedz_telnetu = komenda_telnet("mount | grep " & urzadzenie, telnetclient, 0, "", False)
 
-        If InStr(odpowiedz_telnetu, etykieta_replaced) Then komenda_telnet("umount " & etykieta_replaced, telnetclient, 0, "", False)
+        If InStr(odpowiedz_telnetu, urzadzenie) Then komenda_telnet("umount " & urzadzenie, telnetclient, 0, "", False)
 
-        odpowiedz_telnetu = komenda_telnet("mount | grep " & etykieta_replaced, telnetclient, 0, "", False)
+        odpowiedz_telnetu = komenda_telnet("mount | grep " & urzadzenie, telnetclient, 0, "", False)
 
-        If InStr(odpowiedz_telnetu, etykieta_replaced) < 1 Then
+        If InStr(odpowiedz_telnetu, urzadzenie) < 1 Then
             SCmini.wyswietl_status("Formatowanie partycji...", True)
             ' Reusing the same label keeps the partition findable by label afterwards.
-            If formatuj_partycje_przy_instalacji(etykieta_replaced, etykieta, "EXT3") = False Then
+            If formatuj_partycje_przy_instalacji(urzadzenie, etykieta, "EXT3") = False Then
                 MsgBox("Błąd formatowania partycji, kończę pracę!!!")
                 telnetclient.WriteLine("exit")
                 Exit Function
@@ -765,12 +765,12 @@ Module miniuboot_functions
 
         ' An explicit ext3 mount is tried first, with one retry without a type if MINIx does not
         ' appear in the mount list.
-        komenda_telnet("mkdir /tmp/MINIx ; mount " & etykieta_replaced & " /tmp/MINIx -t ext3", telnetclient, 0, "", False)
+        komenda_telnet("mkdir /tmp/MINIx ; mount " & urzadzenie & " /tmp/MINIx -t ext3", telnetclient, 0, "", False)
 
         odpowiedz_telnetu = komenda_telnet("mount | grep MINI", telnetclient, 0, "", False)
 
         If InStr(odpowiedz_telnetu, "MINIx") < 1 Then
-            komenda_telnet("mkdir /tmp/MINIx ; mount " & etykieta_replaced & " /tmp/MINIx", telnetclient, 0, "", False)
+            komenda_telnet("mkdir /tmp/MINIx ; mount " & urzadzenie & " /tmp/MINIx", telnetclient, 0, "", False)
             odpowiedz_telnetu = komenda_telnet("mount | grep MINI", telnetclient, 0, "", False)
             If InStr(odpowiedz_telnetu, "MINIx") < 1 Then
                 translated_msgbox("Błąd montowania urządzenia. Kończę pracę...", MsgBoxStyle.Exclamation, "Błąd!!!")
@@ -795,13 +795,13 @@ Module miniuboot_functions
 
         ' The archive is uploaded under its local file name, so the tar command below uses that
         ' name, single-quoted for the shell ('\'' stands for a quote in it).
-        plik_compat = Mid(plik_image, InStrRev(plik_image, Path.DirectorySeparatorChar) + 1)
+        nazwa_pliku = Mid(plik_image, InStrRev(plik_image, Path.DirectorySeparatorChar) + 1)
 
-        ret = upload_with_progress("ftp://" & SCmini.adres_ip & "/%2ftmp/MINIx/" & plik_compat, plik_image, "root", "kathrein", False)
+        ret = upload_with_progress("ftp://" & SCmini.adres_ip & "/%2ftmp/MINIx/" & nazwa_pliku, plik_image, "root", "kathrein", False)
 
         If ret = False Then
             write_log(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), True, True)
-            MsgBox(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), 16, SCmini.tytul_aplikacji)
+            MsgBox(LANG.translate("Nieudany uplad pliku image.tar.gz. Kończę pracę...", False), MsgBoxStyle.Critical, SCmini.tytul_aplikacji)
             rozpakuj_image_na_partycji = False
             Exit Function
         End If
@@ -810,7 +810,7 @@ Module miniuboot_functions
 
         SCmini.wyswietl_status("Rozpakowywanie", True)
 
-        odpowiedz_telnetu = komenda_telnet("tar -xzf '/tmp/MINIx/" & Replace(plik_compat, "'", "'\''") & "' -C /tmp/MINIx/", telnetclient, 180, LANG.translate("Rozpakowywanie ", False), False)
+        odpowiedz_telnetu = komenda_telnet("tar -xzf '/tmp/MINIx/" & Replace(nazwa_pliku, "'", "'\''") & "' -C /tmp/MINIx/", telnetclient, 180, LANG.translate("Rozpakowywanie ", False), False)
 
         ' An archive that tar finds invalid ends the function with False.
         If InStr(odpowiedz_telnetu, "invalid tar magic") Then
