@@ -20,8 +20,7 @@ Public Class FormMTC
     End Sub
 
     Private Sub FormMTC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim x = telnetclient.Login("root", "PASSWORD_PLACEHOLDER", 150)
-        TextBoxmtcresponse.Text = x
+        TextBoxmtcresponse.Text = telnetclient.Login("root", "PASSWORD_PLACEHOLDER", 150)
         Dim path As String = SCmini.filesPath & "commands.mtc"
         If IO.File.Exists(path) Then
             Dim streamreader As New IO.StreamReader(path)
@@ -50,7 +49,7 @@ Public Class FormMTC
     End Sub
 
     Private Sub TextBoxMTCcommand_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxMTCcommand.KeyPress
-        If TextBoxMTCcommand.Focused And e.KeyChar = Chr(13) Then
+        If TextBoxMTCcommand.Focused And e.KeyChar = ControlChars.Cr Then
             If TextBoxMTCcommand.Text.Length > 1 Then lastcommand = TextBoxMTCcommand.Text
             e.Handled = True
             telnetclient.WriteLine(TextBoxMTCcommand.Text)

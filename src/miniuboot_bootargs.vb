@@ -5,14 +5,14 @@ Public Class miniuboot_bootargs
 
     Private Sub miniuboot_bootargs_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.SetDesktopLocation(SCmini.DesktopLocation.X + ((SCmini.Width - Me.Width) / 2), SCmini.DesktopLocation.Y + ((SCmini.Height - Me.Height) / 2))
-        Dim upload_succedded As Boolean
+        Dim upload_succeeded As Boolean
 
         Dim telnet_status As String
 
         ' The %2f is an encoded "/", so the FTP path starts at the filesystem root rather than the
         ' login directory.
-        upload_succedded = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/bootargs.tar.gz", SCmini.filesPath & "bootargs.tar.gz", SCmini.login, SCmini.pass)
-        If Not upload_succedded Then
+        upload_succeeded = upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/bootargs.tar.gz", SCmini.filesPath & "bootargs.tar.gz", SCmini.login, SCmini.pass)
+        If Not upload_succeeded Then
             MsgBox(LANG.translate("Error uploading file, quitting...", False))
             Exit Sub
         End If
@@ -96,17 +96,17 @@ Public Class miniuboot_bootargs
         Dim myListItem As ListViewItem
         ' Split on CR only; the LF left at the start of each piece is stripped below. Lines
         ' without "=", such as the backup file header, are skipped.
-        splits = printenv.Split(New [Char]() {Chr(13)})
+        splits = printenv.Split(New [Char]() {ControlChars.Cr})
         For Each test_line In splits
             If InStr(test_line, "=") Then
                 ' The name ends at the first "=", so values may hold "=": bootargs=console=ttyAS0
                 ' gives name bootargs and value console=ttyAS0.
                 Dim kolumna_nazwa As String = Mid$(test_line, 1, InStr(test_line, "=") - 1)
-                kolumna_nazwa = Replace(kolumna_nazwa, Chr(13), "")
-                kolumna_nazwa = Replace(kolumna_nazwa, Chr(10), "")
+                kolumna_nazwa = Replace(kolumna_nazwa, vbCr, "")
+                kolumna_nazwa = Replace(kolumna_nazwa, vbLf, "")
                 Dim kolumna_wartosc As String = Mid$(test_line, InStr(test_line, "=") + 1)
-                kolumna_wartosc = Replace(kolumna_wartosc, Chr(13), "")
-                kolumna_wartosc = Replace(kolumna_wartosc, Chr(10), "")
+                kolumna_wartosc = Replace(kolumna_wartosc, vbCr, "")
+                kolumna_wartosc = Replace(kolumna_wartosc, vbLf, "")
                 myListItem = New ListViewItem(kolumna_nazwa)
                 ListView_bootargs.Items.Add(myListItem)
                 myListItem.SubItems.Add(kolumna_wartosc)
@@ -116,17 +116,17 @@ Public Class miniuboot_bootargs
                 End If
             End If
         Next
-        Dim magia_width1 As Integer
-        Dim magia_width2 As Integer
+        Dim content_width As Integer
+        Dim header_width As Integer
         For counter = 0 To ListView_bootargs.Columns.Count - 1
-            magia_width1 = 0
-            magia_width2 = 0
+            content_width = 0
+            header_width = 0
             ' Width -1 fits the contents and -2 fits the header; the larger of the two is kept.
             ListView_bootargs.Columns(counter).Width = -1                 ' Autosizes column width to it's contents'
-            magia_width1 = ListView_bootargs.Columns(counter).Width
+            content_width = ListView_bootargs.Columns(counter).Width
             ListView_bootargs.Columns(counter).Width = -2                 ' Autosizes column width to it's header'
-            magia_width2 = ListView_bootargs.Columns(counter).Width
-            If magia_width1 > magia_width2 Then
+            header_width = ListView_bootargs.Columns(counter).Width
+            If content_width > header_width Then
                 ListView_bootargs.Columns(counter).Width = -1
             Else
                 ListView_bootargs.Columns(counter).Width = -2

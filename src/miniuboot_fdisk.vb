@@ -151,7 +151,7 @@ Public Class miniuboot_fdisk
             ' The third field of mount output is the mount point. The text from the first "/" up
             ' to the CRLF is the first mounted partition of this device.
             odp_telnet_all2 = komenda_telnet("mount | grep '" & wybrane_urzadzenie & "' | awk '{print $3}'", tn, 0, "", False) : odp_telnet_all2 = Mid(odp_telnet_all2, InStr(odp_telnet_all2, "/"))
-            odp_telnet_all2 = Mid(odp_telnet_all2, 1, InStr(odp_telnet_all2, Chr(13) & Chr(10)) - 1)
+            odp_telnet_all2 = Mid(odp_telnet_all2, 1, InStr(odp_telnet_all2, vbCrLf) - 1)
             komenda_telnet("umount " & odp_telnet_all2, tn, 0, "", False)
         Next
         odp_telnet_all2 = komenda_telnet("mount | grep '" & wybrane_urzadzenie & "[0-9]'", tn, 0, "", False)
