@@ -66,10 +66,7 @@ Module functions
             MsgBox(LANG.translate("Nie wybrano pliku, kończę pracę...", False))
             Return False
         Else
-            Dim wyslany_plik As String = SCmini.OpenFileDialog1.FileName
-
-
-            Return wyslany_plik
+            Return SCmini.OpenFileDialog1.FileName
 
         End If
 
@@ -91,13 +88,13 @@ Module functions
             write_log(LANG.translate("Upload pliku ", False) & pathfile & LANG.translate(" do ", False) & link)
             SCmini.wyswietl_status(LANG.translate("Upload pliku ", False) & plik, False)
             Dim reqStream As IO.Stream = request.GetRequestStream()
-            Dim buffer As Integer = Math.Ceiling(content.Length / 100)
+            Dim porcja As Integer = Math.Ceiling(content.Length / 100)
             Dim offset As Integer
             For i = 0 To 100
-                If offset + buffer > content.Length Then buffer = content.Length - offset
-                reqStream.Write(content, offset, buffer)
+                If offset + porcja > content.Length Then porcja = content.Length - offset
+                reqStream.Write(content, offset, porcja)
                 Threading.Thread.Sleep(150)
-                offset += buffer
+                offset += porcja
                 If miniuboot = True Then
                     miniuboot_fdisk.zapisz_status(LANG.translate("Nagrano ", True) & i & "% " & LANG.translate("pliku ", False) & plik)
                 Else
@@ -194,18 +191,18 @@ Module functions
             If Not telnetclient.IsConnected Then Exit Do
             If Not (telnetclient.WriteLine(komenda2send)) Then Exit Do
             Threading.Thread.Sleep(sleep)
-            Dim x As String = telnetclient.Read
-            Dim y As String
-            If InStr(x, komenda) Then
-                y = Mid(x, InStr(x, komenda) + Len(komenda))
+            Dim odczyt As String = telnetclient.Read
+            Dim odpowiedz As String
+            If InStr(odczyt, komenda) Then
+                odpowiedz = Mid(odczyt, InStr(odczyt, komenda) + Len(komenda))
             Else
-                y = x
+                odpowiedz = odczyt
             End If
-            If Replace(y, vbCrLf, "") <> "" Then operacja &= y
-            If InStr(y, "#") Then
+            If Replace(odpowiedz, vbCrLf, "") <> "" Then operacja &= odpowiedz
+            If InStr(odpowiedz, "#") Then
                 result = True
             End If
-            If InStr(y, "[SifTeam]$") Then
+            If InStr(odpowiedz, "[SifTeam]$") Then
                 result = True
             End If
 
@@ -383,8 +380,8 @@ Module functions
         End Try
 
         If Not err AndAlso Not Replace(wersja_aktualna, ",", ".") = Replace(wersja, ",", ".") Then
-            Dim tytul As MsgBoxResult = MsgBox("Korzystasz z nieaktualnej wersji instalatora." & vbNewLine & "Twoja wersja: " & wersja_aktualna & vbNewLine & "Wersja dostępna: " & wersja & vbNewLine & vbNewLine & "Czy chcesz pobrać i zainstalować nową wersję?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Update wersji instalatora!")
-            If tytul = MsgBoxResult.Yes Then
+            Dim odpowiedz As MsgBoxResult = MsgBox("Korzystasz z nieaktualnej wersji instalatora." & vbNewLine & "Twoja wersja: " & wersja_aktualna & vbNewLine & "Wersja dostępna: " & wersja & vbNewLine & vbNewLine & "Czy chcesz pobrać i zainstalować nową wersję?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Update wersji instalatora!")
+            If odpowiedz = MsgBoxResult.Yes Then
                 link = get_download_URL_from_skydrive(URL_link, nazwa_pliku)
                 SCmini.SaveFileDialog1.Filter = "Pliki zip|*.zip|Wszystkie pliki|*.*"
                 SCmini.SaveFileDialog1.FileName = nazwa_pliku
@@ -394,9 +391,7 @@ Module functions
                     MsgBox(LANG.translate("Nie wybrano pliku, kończę...", False))
                     Return False
                 End If
-                Dim tempFileName As String
-                tempFileName = SCmini.SaveFileDialog1.FileName
-                If Not Pobierz_plik_do_lokalizacji(link, tempFileName) Then MsgBox(LANG.translate("Błąd pobierania pliku.", False))
+                If Not Pobierz_plik_do_lokalizacji(link, SCmini.SaveFileDialog1.FileName) Then MsgBox(LANG.translate("Błąd pobierania pliku.", False))
 
                 Return False
             End If

@@ -3,8 +3,6 @@ Public Class neutrino_dodatki
         Dim plik_dodatku As String = "brak obsługi"
         Dim do_wyslania As String = ""
         Dim wynik_telnet As String
-        Dim wynik_telnet2 As String
-        Dim wynik_telnet3 As String
         Select Case nazwa_dodatku
             Case "Instalacja wtyczki zmiany formatu ekranu pod żółtym klawiszem"
                 SCmini.wyswietl_status("Pobieranie dodatku...", True)
@@ -109,7 +107,7 @@ Public Class neutrino_dodatki
             do_wyslania = Replace(do_wyslania, "cd /", "cd " & root_path)
             If InStr(plik_dodatku, "tar.gz") <> 0 Then
                 SCmini.wyswietl_status("Nagrywanie dodatku do tunera...", True)
-                If upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/dodatek.tar.gz", plik_dodatku, CStr(SCmini.login), CStr(SCmini.pass)) = False Then
+                If upload_file_2_kathrein("ftp://" & SCmini.adres_ip & "/%2ftmp/dodatek.tar.gz", plik_dodatku, SCmini.login, SCmini.pass) = False Then
                     MsgBox(translate("Error uploading file, quitting...", False))
                     Return False
                 End If
@@ -121,11 +119,9 @@ Public Class neutrino_dodatki
                 Return False
             Else
                 Dim tn As New MinimalisticTelnet.TelnetConnection(SCmini.adres_ip, 23)
-                wynik_telnet = tn.Login(CStr(SCmini.login), CStr(SCmini.pass), 350)
+                wynik_telnet = tn.Login(SCmini.login, SCmini.pass, 350)
                 write_log(translate("Connection status: ", False) & wynik_telnet, True, True)
-                wynik_telnet2 = ""
-                wynik_telnet3 = ""
-                wynik_telnet3 = komenda_telnet(do_wyslania, tn, 0, "", False)
+                komenda_telnet(do_wyslania, tn, 0, "", False)
 
                 SCmini.wyswietl_status("Akcja wykonana :)", True)
                 tn.WriteLine("exit")
@@ -146,6 +142,6 @@ Public Class neutrino_dodatki
     End Sub
 
     Private Sub neutrino_dodatki_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.SetDesktopLocation(CInt(SCmini.DesktopLocation.X + ((SCmini.Width - Me.Width) / 2)), SCmini.DesktopLocation.Y + 30)
+        Me.SetDesktopLocation(SCmini.DesktopLocation.X + ((SCmini.Width - Me.Width) / 2), SCmini.DesktopLocation.Y + 30)
     End Sub
 End Class
