@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 6: "Obsługa dodatków do Neutrino", against the receiver and web stand-ins.</summary>
+''' <summary>"Obsługa dodatków do Neutrino", against the receiver and web stand-ins.</summary>
 Public Class AddOnTests
 
     Private Shared Function AddOns() As neutrino_dodatki

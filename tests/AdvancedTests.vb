@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Jobs 7, 8 and 13: the advanced options window and two of its buttons.</summary>
+''' <summary>The advanced options window and two of its buttons.</summary>
 Public Class AdvancedTests
 
     Private Shared Function Advanced() As miniuboot

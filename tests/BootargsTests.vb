@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 12: "Robótki ręczne w u-boocie" (miniuboot_bootargs) against the receiver stand-in.</summary>
+''' <summary>"Robótki ręczne w u-boocie" (miniuboot_bootargs) against the receiver stand-in.</summary>
 Public Class BootargsTests
 
     Private Shared Function Editor() As miniuboot_bootargs

@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 10: "Zarządzanie bootmenu" (miniuboot_bootmenu) against the receiver stand-in.</summary>
+''' <summary>"Zarządzanie bootmenu" (miniuboot_bootmenu) against the receiver stand-in.</summary>
 Public Class BootmenuTests
 
     Private Shared Function Menu() As miniuboot_bootmenu

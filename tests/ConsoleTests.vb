@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 11: the telnet console (FormMTC) against the receiver stand-in.</summary>
+''' <summary>The telnet console (FormMTC) against the receiver stand-in.</summary>
 Public Class ConsoleTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 9: "Obsługa dysku i partycji" (miniuboot_fdisk) against the receiver stand-in.</summary>
+''' <summary>"Obsługa dysku i partycji" (miniuboot_fdisk) against the receiver stand-in.</summary>
 Public Class FdiskTests
 
     Private Shared Function Disks() As miniuboot_fdisk

@@ -1,4 +1,4 @@
-''' <summary>Job 4: "Wgraj nową wersję Neutrino do flasha" against the receiver stand-in.</summary>
+''' <summary>"Wgraj nową wersję Neutrino do flasha" against the receiver stand-in.</summary>
 Public Class FlashTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Job 3: "Instalacja mini-uboot i Neutrino" against the receiver stand-in.</summary>
+''' <summary>"Instalacja mini-uboot i Neutrino" against the receiver stand-in.</summary>
 Public Class InstallTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports miniuboot_instalator
 
-''' <summary>Job 2: translations (LANG.translate), through the start and on their own.</summary>
+''' <summary>Translations (LANG.translate), through the start and on their own.</summary>
 Public Class LangTests
 
     Private Const Translations As String = "msgid ""Wyjście""" & vbLf & "msgEN ""Exit""" & vbLf &

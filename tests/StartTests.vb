@@ -1,4 +1,4 @@
-''' <summary>Job 1: the start (SCmini_Load) and its update check.</summary>
+''' <summary>The start (SCmini_Load) and its update check.</summary>
 Public Class StartTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Job 5: "Rozpakuj E2/N na partycji MINIx" against the receiver stand-in.</summary>
+''' <summary>"Rozpakuj E2/N na partycji MINIx" against the receiver stand-in.</summary>
 Public Class UnpackTests
 
     <Fact>
